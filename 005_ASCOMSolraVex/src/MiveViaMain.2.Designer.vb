@@ -1,0 +1,63 @@
+Partial Class MiveViaMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonShuterOn As System.Windows.Forms.Button
+    Friend WithEvents ButtonCW As System.Windows.Forms.Button
+    Friend WithEvents ButtonCCW As System.Windows.Forms.Button
+    Friend WithEvents ButtonPark As System.Windows.Forms.Button
+    Friend WithEvents ButtonSyncScope As System.Windows.Forms.Button
+    Friend WithEvents ButtonHome As System.Windows.Forms.Button
+    Friend WithEvents ButtonShuterOff As System.Windows.Forms.Button
+    Friend WithEvents TelescopeAlt As System.Windows.Forms.Label
+    Friend WithEvents LabelCurrentDomePosition As System.Windows.Forms.Label
+    Friend WithEvents ButtonGoTo As System.Windows.Forms.Button
+    Friend WithEvents DomeMoveDirection As System.Windows.Forms.Label
+    Friend WithEvents button_Config As System.Windows.Forms.Button
+    Friend WithEvents Sensor5_Label As System.Windows.Forms.Label
+    Friend WithEvents Sensor4_Label As System.Windows.Forms.Label
+    Friend WithEvents Sensor3_Label As System.Windows.Forms.Label
+    Friend WithEvents Sensor1_Label As System.Windows.Forms.Label
+    Friend WithEvents Sensor5 As System.Windows.Forms.CheckBox
+    Friend WithEvents Sensor4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Sensor3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Sensor1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ButtonSkyTrack As System.Windows.Forms.Button
+    Friend WithEvents DomeActionLabel As System.Windows.Forms.Label
+    Friend WithEvents ShutterStateLabel As System.Windows.Forms.Label
+    Friend WithEvents ButtonShuterStop As System.Windows.Forms.Button
+    Friend WithEvents LabelDomeGoToPosition As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents ButtonExit As System.Windows.Forms.Button
+    Friend WithEvents ButtonDomeStop As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents ButtonOnOff_All As System.Windows.Forms.Button
+    Friend WithEvents PictureBox_DomeImage As System.Windows.Forms.PictureBox
+    Friend WithEvents AscomButton As System.Windows.Forms.Button
+    Friend WithEvents TelescopeDec As System.Windows.Forms.Label
+    Friend WithEvents TelescopeHa As System.Windows.Forms.Label
+    Friend WithEvents TelescopeAz As System.Windows.Forms.Label
+    Friend WithEvents ButtonMinMaxInterface As System.Windows.Forms.Button
+    Friend WithEvents DomeActionLabelSmallSize As System.Windows.Forms.Label
+    Friend WithEvents ButtonTopMost As System.Windows.Forms.Button
+    Friend WithEvents ProgresIndicator As System.Windows.Forms.Label
+    Friend WithEvents ErrorStateLabel As System.Windows.Forms.Label
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ButtonTelescopePark As System.Windows.Forms.Button
+    Friend WithEvents ButtonTelescopeHome As System.Windows.Forms.Button
+    Friend WithEvents ButtonTelescopeConnect As System.Windows.Forms.Button
+    Friend WithEvents Telescope_Status As System.Windows.Forms.Label
+    Friend WithEvents Ico_Fan As System.Windows.Forms.PictureBox
+    Friend WithEvents Ico_Telescope As System.Windows.Forms.PictureBox
+    Friend WithEvents Ico_CCD As System.Windows.Forms.PictureBox
+    Friend WithEvents Ico_Light As System.Windows.Forms.PictureBox
+    Friend WithEvents ButtonDerotate As System.Windows.Forms.Button
+
+End Class
