@@ -122,7 +122,7 @@ namespace DomeMapPoint_Org
             // Each call writes up to six entries: the point, its ±360 copies, and three
             // opposite-side copies. It therefore needs six free slots, and a point that does not
             // fit is dropped silently.
-            if ((c.val + 6) < n)//for cilindric accuracy situations
+            if ((c.val + 6) <= n)//for cilindric accuracy situations
             {
 
                 //central
@@ -329,7 +329,7 @@ namespace DomeMapPoint_Org
             Point[] points;
             if (isOpositeMode)
             {
-                n = n_oposite;
+                n = c_oposite.val;
                 points = new Point[n_oposite];
                 // This takes the stored array itself, not a copy, so the distance updates and the
                 // sort below reorder the stored points in place.
@@ -337,13 +337,13 @@ namespace DomeMapPoint_Org
             }
             else
             {
-                n = n_normal;
+                n = c_normal.val;
                 points = new Point[n_normal];
                 points = points_original_normal;
             }
 
-            // n is the capacity set by init, not the number of points added. It is zero only
-            // before init or after exit.
+            // n is the number of entries added, not the capacity set by init. It is zero before
+            // any point is added, and after exit.
             if (n == 0)
             {
                 sol.D_az = -1.0;
@@ -358,12 +358,13 @@ namespace DomeMapPoint_Org
                 // wrap-around copies let a target near 0 or 360 degrees still find neighbours
                 // across the seam.
                 points[i].distance = System.Math.Sqrt((points[i].T_az - az) * (points[i].T_az - az) + (points[i].T_alt - alt) * (points[i].T_alt - alt));
-                // The first point within accuracy is returned unchanged. All three triangle
-                // vertices are set to it, so the getters report a single point.
+                // The first point within accuracy is returned, its dome azimuth folded back by one
+                // turn as below. All three triangle vertices are set to it, so the getters report a
+                // single point.
                 if (points[i].distance <= accuracy)
                 {
                     Point p0 = points[i];
-                    p0.D_az = points[i].D_az;
+                    p0.D_az = points[i].D_az < 0.0 ? points[i].D_az + 360.0 : (points[i].D_az > 360.0 ? points[i].D_az - 360.0 : points[i].D_az);
                     p0.D_alt = points[i].D_alt;
                     T = S = F = i;
                     this.T1 = points[F];
@@ -377,7 +378,7 @@ namespace DomeMapPoint_Org
 
             // After this, index 0 is the nearest point, and F stays 0 for the whole search. Every
             // triangle tried has the nearest point as one corner.
-            System.Array.Sort(points, new PointComparer());
+            System.Array.Sort(points, 0, n, new PointComparer());
 
             F = 0;
             S = F + 1;

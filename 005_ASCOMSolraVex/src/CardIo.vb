@@ -1205,3 +1205,10 @@ Public Class CardIo
     End Property
 
 End Class
+
+''' <summary>
+''' The state Config asks of the card's auto-close events when it saves.
+''' </summary>
+Public Enum CardDllEvent
+    dllEventEnable = 1
+End Enum

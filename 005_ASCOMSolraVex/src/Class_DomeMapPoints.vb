@@ -286,7 +286,7 @@ Public Class Class_DomeMapPoints
             Do While (_alt <= 85)
                 dome_az = 360 * (Rnd())
                 dome_alt = 90 * (Rnd())
-                add(PierFlip, dome_az, dome_alt, dome_az, dome_alt, DomeMapPoint_Org.TPointStatus.MapPoint)
+                add(PierFlip, dome_az, dome_alt, dome_az, dome_alt, DomeMapPoint_Org.TPointStatus.st_Genrated)
                 GenerateDomeMapPoints_Random += 1
                 _alt += 5
             Loop
@@ -318,7 +318,7 @@ Public Class Class_DomeMapPoints
                 ' Azimuths above 180, including 360, are stored as pier flipped.
                 PierFlipCorrection = dome_az > 180.0 ' if azimut > 180 then we must include that the telescope is flip
 
-                add(PierFlipCorrection, dome_az, dome_alt, dome_az, dome_alt, DomeMapPoint_Org.TPointStatus.MapPoint)
+                add(PierFlipCorrection, dome_az, dome_alt, dome_az, dome_alt, DomeMapPoint_Org.TPointStatus.st_Genrated)
 
                 GenerateDomeMapPoints_Flat += 1
             Next
@@ -338,7 +338,7 @@ Public Class Class_DomeMapPoints
         Dim OldMapSetting As Boolean = My.Settings.Def_MapPoint_UseMapPoint
 
         ' The setting is switched off for the loop and restored after it, and the points are
-        ' stored as CalibrationPoint.
+        ' stored as st_StandardProcMaping points.
         My.Settings.Def_MapPoint_UseMapPoint = False 'must forced to show that the point is calibration point
 
         Dim hourangle As Double
@@ -362,7 +362,7 @@ Public Class Class_DomeMapPoints
                 Dim PierFlipCorrection As Boolean
                 PierFlipCorrection = curr_tele_az > 180.0 ' if azimut > 180 then we must include that the telescope is flip
 
-                add(PierFlipCorrection, curr_tele_az, curr_tele_alt, curr_dome_az, curr_tele_alt, DomeMapPoint_Org.TPointStatus.CalibrationPoint)
+                add(PierFlipCorrection, curr_tele_az, curr_tele_alt, curr_dome_az, curr_tele_alt, DomeMapPoint_Org.TPointStatus.st_StandardProcMaping)
                 GenerateDomeMapPoints_Dome += 1
             Next
 
@@ -382,9 +382,9 @@ Public Class Class_DomeMapPoints
         End If
         D_Alt = p.D_alt
         D_az = p.D_az
-        T1 = DomeMapPointsDLL.T1
-        T2 = DomeMapPointsDLL.T2
-        T3 = DomeMapPointsDLL.T3
+        T1 = DomeMapPointsDLL.get_T1()
+        T2 = DomeMapPointsDLL.get_T2()
+        T3 = DomeMapPointsDLL.get_T3()
 
         Return p
 ' Any error ends here and D_az = -1 tells the caller no position was found.

@@ -731,8 +731,8 @@ L1:
         Else
             Select Case ScopeType
                 Case "ASCOM"
-                    ' The async ASCOM path returns without moving when CanSlaveAsync is False.
-                    If Scope.CanSlaveAsync = False Then Exit Sub
+                    ' The async ASCOM path returns without moving when CanSlewAsync is False.
+                    If Scope.CanSlewAsync = False Then Exit Sub
                     If Scope.AtPark = True Then Exit Sub
                     Tracking = False
                     Scope.SlewToAltAzAsync(Az, Alt) ' <== Slew Asynchronous to a Alt and Az ( Alt, Az)
@@ -774,7 +774,7 @@ L1:
         Else
             Select Case ScopeType
                 Case "ASCOM"
-                    If Scope.CanSlaveAsync = False Then Exit Sub
+                    If Scope.CanSlewAsync = False Then Exit Sub
                     If Scope.AtPark = True Then Exit Sub
                     Tracking = False
                     Scope.SlewToCoordinatesAsync(Ra, Dec) ' <== Slew to a Ra and Dec (Ra, Dec)

@@ -13,7 +13,7 @@ Partial Public Class Config
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Config_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Config_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If myDome.card IsNot Nothing Then
             ' The rotate range reaches the card whether or not the user then chooses to save.
@@ -33,7 +33,7 @@ Partial Public Class Config
         End If
     End Sub
 
-    Private Sub Config_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Config_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'Define the path to the help file
 
@@ -53,14 +53,14 @@ Partial Public Class Config
             ' path, so the form keeps its designer values.
             myDome.RestoreMyDefaultsSettings() ' Read the defaults variables to Mysettings
             My.Settings.Save()
-            myDome.Config_Read_Write_to_Registry(Dome.TReadWriteSelector.selSave) ' Read default 
+            myDome.Config_Read_Write_to_Registry(myDome.TReadWriteSelector.selSave) ' Read default 
 
         Else
 
             '
             ' The driver is properly registered in the ASCOM Profile. Read the variabls from the Profile and the configuration form.
             '
-            myDome.Config_Read_Write_to_Registry(Dome.TReadWriteSelector.selLoad) ' Read from Regstry to MysSettings
+            myDome.Config_Read_Write_to_Registry(myDome.TReadWriteSelector.selLoad) ' Read from Regstry to MysSettings
             ' The profile is read into My.Settings first, because LoadSettings fills the form from
             ' My.Settings.
             LoadSettings()    ' Read the Variables from Mysettings to the configuration form
@@ -253,7 +253,7 @@ Partial Public Class Config
 
         ' Below, Write myDome settings into the ASCOM Profile
 
-        myDome.Config_Read_Write_to_Registry(Dome.TReadWriteSelector.selSave) ' Save to the ASCOM Profile only the variables linked to the configuration form
+        myDome.Config_Read_Write_to_Registry(myDome.TReadWriteSelector.selSave) ' Save to the ASCOM Profile only the variables linked to the configuration form
 
         ' Above, Write myDome settings into the ASCOM Profile
 

@@ -363,7 +363,7 @@ Public Class Dome
                 ' is reused as it stands.
                 If myDome.m_scope Is Nothing Then
                     myDome.TelescopeInit()
-                    myDome.m_scope.Link("Def_Telescope_Type") = True
+                    myDome.m_scope.Connect(My.Settings.Def_Telescope_Type) = True
                 End If
                 ' Enabling slaving performs one sync to the scope and waits until the dome
                 ' stops.

@@ -450,7 +450,7 @@ Err_Handler:
     Private Sub Button_MapPoint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_MapPoint.Click
         If myDome.Points.MapPointIndex > -1 Then
             Dim mp As DomeMapPoint_Org.Point = myDome.Points.MapPoints.Item(myDome.Points.MapPointIndex)
-            mp.status = DomeMapPoint_Org.TPointStatus.psMapPoint
+            mp.status = DomeMapPoint_Org.TPointStatus.st_ManualMapped
             mp.D_az = myDome.DomeAz
             ' Unlike the test calculation, only Checked counts as a flip here, so Indeterminate
             ' stores False.
@@ -502,7 +502,7 @@ Err_Handler:
                                       myDome.m_scope.Alt, _
                                       myDome.DomeAz, _
                                       myDome.m_scope.Alt, _
-                                      DomeMapPoint_Org.TPointStatus.psMapPoint)
+                                      DomeMapPoint_Org.TPointStatus.st_ManualMapped)
 
                 ' The new point is last, so it becomes the selected one.
                 myDome.Points.MapPointIndex = myDome.Points.NumberOfPoints - 1

@@ -347,7 +347,7 @@ Module Dome_TopLevel_Command
     Public Sub ExecuteScript(ByVal ScriptName As String)
         If Not MiveViaUSB_cardExists_Top(myDome.card) Then Exit Sub
         Dim m_ScF As DomeScriptProcesor = New DomeScriptProcesor
-        If m_ScF.IsScriptEmpty(ScriptName) Then
+        If m_ScF.ScriptExists(ScriptName) Then
             myDome.MiveViaMainForm.CurrentScriptName.Text = ScriptName
             Application.DoEvents()
             m_ScF.RunScript(ScriptName)

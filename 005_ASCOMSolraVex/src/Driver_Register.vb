@@ -158,8 +158,8 @@ Public Class Driver_Register
             mes = New System.Net.Mail.SmtpClient
             s = New System.Net.Mail.MailMessage
             mes.Credentials = New System.Net.NetworkCredential("register@company.example", "YOUR_SMTP_PASSWORD")
-            mes.Port = 587
-            mes.Host = "poczta.top100.net.pl"
+            mes.Port = My.Settings.Def_Reg_SmtpPort
+            mes.Host = My.Settings.Def_Reg_SmtpHost
             s = New System.Net.Mail.MailMessage
             ' The sender is built as name<email>. A malformed result throws here and is shown by
             ' the Catch below.

@@ -1,3 +1,4 @@
+Imports ASCOM.SolraVex.CardIo
 Imports System
 Imports DCMlib_10
 Imports System.BitConverter
@@ -200,11 +201,10 @@ RetrivedCardError:
     End Function
 
     ''' <summary>
-    ''' This is the default property, so card(role) reads an input. The role is first mapped through
-    ''' the InpRole table and then to a fixed card input. A role not listed returns the CheckState
-    ''' default, Unchecked.
+    ''' The role is first mapped through the InpRole table and then to a fixed card input. A role
+    ''' not listed returns the CheckState default, Unchecked.
     ''' </summary>
-    Private Default ReadOnly Property GetInput(ByVal i As TInpRole) As CheckState
+    Private ReadOnly Property GetInput(ByVal i As TInpRole) As CheckState
         Get
             Select Case InpRole(i)
                 'Card io inputs

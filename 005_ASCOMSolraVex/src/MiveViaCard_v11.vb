@@ -1,3 +1,4 @@
+Imports ASCOM.SolraVex.CardIo
 Imports System.Collections.Concurrent
 Imports System.Runtime.InteropServices
 Imports System.Text
@@ -206,10 +207,10 @@ Public Class MiveViaCard_v11
     Private Function CardInit()
         ' Index 0 of mInp and mOut is not used; roles start at 1.
         For i = 1 To 13
-            Inp(i) = vbUnchecked
+            Inp(i) = CheckState.Unchecked
         Next
         For i = 1 To 18
-            Out(i) = vbUnchecked
+            Out(i) = CheckState.Unchecked
         Next
         GetInputRoleFromDefSettings()
         GetOutRoleFromDefSettings()
@@ -935,11 +936,11 @@ L2:
         ' Different values can be obtains using this READ ONLY functions
         Get
             Shutter_1_State = TShutterState.ShutterUnknown
-            If Me.Shutter_1_Stop <> vbUnchecked Then Shutter_1_State = CardIo.TShutterState.ShutterStop
-            If Me.Inp(CardIo.TInpRole.Shutter_1_Open) <> vbUnchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsOpen
-            If Me.Inp(CardIo.TInpRole.Shutter_1_Close) <> vbUnchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsClose
-            If Me.Shutter_1_Close <> vbUnchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsClosing
-            If Me.Shutter_1_Open <> vbUnchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsOpening
+            If Me.Shutter_1_Stop <> CheckState.Unchecked Then Shutter_1_State = CardIo.TShutterState.ShutterStop
+            If Me.Inp(CardIo.TInpRole.Shutter_1_Open) <> CheckState.Unchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsOpen
+            If Me.Inp(CardIo.TInpRole.Shutter_1_Close) <> CheckState.Unchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsClose
+            If Me.Shutter_1_Close <> CheckState.Unchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsClosing
+            If Me.Shutter_1_Open <> CheckState.Unchecked Then Shutter_1_State = CardIo.TShutterState.ShutterIsOpening
             Return Shutter_1_State
         End Get
     End Property
@@ -1041,11 +1042,11 @@ L2:
         ' Different values can be obtains using this READ ONLY functions
         Get
             Shutter_2_State = TShutterState.ShutterUnknown
-            If Me.Shutter_2_Stop <> vbUnchecked Then Shutter_2_State = CardIo.TShutterState.ShutterStop
-            If Me.Inp(CardIo.TInpRole.Shutter_2_Open) <> vbUnchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsOpen
-            If Me.Inp(CardIo.TInpRole.Shutter_2_Close) <> vbUnchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsClose
-            If Me.Shutter_2_Close <> vbUnchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsClosing
-            If Me.Shutter_2_Open <> vbUnchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsOpening
+            If Me.Shutter_2_Stop <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterStop
+            If Me.Inp(CardIo.TInpRole.Shutter_2_Open) <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsOpen
+            If Me.Inp(CardIo.TInpRole.Shutter_2_Close) <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsClose
+            If Me.Shutter_2_Close <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsClosing
+            If Me.Shutter_2_Open <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsOpening
             If Me.Shutter_2_Open = CheckState.Checked Or Me.Shutter_2_Close = CheckState.Checked Then
 
                 m_Shutter_Move_Counter_2 = m_Shutter_Move_Counter_2 + 1

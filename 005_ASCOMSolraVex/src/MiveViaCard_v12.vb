@@ -1,3 +1,5 @@
+Imports ASCOM.SolraVex.CardIo
+
 Public Class MiveViaCard_v12
 
     ''' <summary>

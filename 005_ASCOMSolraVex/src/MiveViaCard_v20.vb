@@ -177,7 +177,7 @@ l2:
     ''' number, so remapping a role in InpRole moves which card bit the slot reads. A role
     ''' number outside 1 to 13 falls through and returns Unchecked.
     ''' </summary>
-    Private Default ReadOnly Property [GetInput](ByVal i As CardIo.TInpRole) As CheckState
+    Private ReadOnly Property [GetInput](ByVal i As CardIo.TInpRole) As CheckState
         Get
             Select Case InpRole(i)
                 Case CardIo.TInpRole.AzCounter

@@ -677,7 +677,7 @@ Partial Public Class MiveViaMain
                 myDome.ScopeHourAngleTxt = FmtSexaHour(myDome.m_scope.Ra, True)
                 myDome.ScopeDecTxt = FmtSexa(myDome.m_scope.Dec, True)
                 myDome.ScopePierSide = myDome.m_scope.SideOfPier
-                Scope_Pier_Side.Text = myDome.m_scope.get_SideOfPier_ToString(myDome.ScopePierSide)
+                Scope_Pier_Side.Text = myDome.m_scope.SideOfPier_ToString(myDome.ScopePierSide)
             End If
         Else
             myDome.ScopeConnected = False

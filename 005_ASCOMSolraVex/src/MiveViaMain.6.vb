@@ -442,16 +442,16 @@ Partial Public Class MiveViaMain
         Shell(startInfo + "\Internet Explorer\iexplore.exe http://ascom-standards.org/", AppWinStyle.MaximizedFocus)
     End Sub
 
-    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Dim MiveViaAboutBox As New MiveViaAboutBox
         MiveViaAboutBox.Show()
     End Sub
-    Private Sub MiveViaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MiveViaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MiveViaToolStripMenuItem.Click
         Dim startInfo As String = My.Computer.FileSystem.SpecialDirectories.ProgramFiles
         Shell(startInfo + "\Internet Explorer\iexplore.exe http://www.dome-vendor.example", AppWinStyle.MaximizedFocus)
     End Sub
 
-    Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
         ' Show the help, specifying ourselves as the "parent" form, so the help window is modal to us, and passing the
         ' name of the help file, which is the same as this app name, but with .CHM extension
         Help.ShowHelp(Me, myDome.HelpFileName)
@@ -466,61 +466,61 @@ Partial Public Class MiveViaMain
 
         RegisterUpdate.Show()
     End Sub
-    Private Sub ConfigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ConfigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfigToolStripMenuItem.Click
         OpenConfigWindow()
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ToolStripMenuOnOffAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuOnOffAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuOnOffAll.Click
         OnOffAllRelays()
     End Sub
 
-    Private Sub SyncWithScopeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SyncWithScopeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SyncWithScopeToolStripMenuItem.Click
         myDome.MyDomeSyncScope()
     End Sub
 
-    Private Sub CCWToolStripMenuItem_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CCWToolStripMenuItem_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CCWToolStripMenuItem.MouseDown
         MyDomeMoveCCW()
     End Sub
-    Private Sub CCWToolStripMenuItem_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CCWToolStripMenuItem_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CCWToolStripMenuItem.MouseUp
         Dome_TopLevel_Command.MyDomeStop_Top()
     End Sub
 
-    Private Sub CWToolStripMenuItem_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CWToolStripMenuItem_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CWToolStripMenuItem.MouseDown
         MyDomeMoveCW()
     End Sub
-    Private Sub CWToolStripMenuItem_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CWToolStripMenuItem_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CWToolStripMenuItem.MouseUp
         Dome_TopLevel_Command.MyDomeStop_Top()
     End Sub
 
-    Private Sub HomeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HomeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HomeToolStripMenuItem.Click
         Dome_TopLevel_Command.MyDomeHome_Top()
     End Sub
 
-    Private Sub ParkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ParkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParkToolStripMenuItem.Click
         Dome_TopLevel_Command.MyDomePark_Top()
     End Sub
 
-    Private Sub DomeStopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DomeStopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DomeStopToolStripMenuItem.Click
         Dome_TopLevel_Command.MyDomeStop_Top()
     End Sub
 
-    Private Sub ShutterOnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShutterOnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShutterOnToolStripMenuItem.Click
         Dome_TopLevel_Command.myDomeShutterOpen_Top()
     End Sub
 
-    Private Sub ShutterOffToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShutterOffToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShutterOffToolStripMenuItem.Click
         Dome_TopLevel_Command.myDomeShutterClose_Top()
     End Sub
 
-    Private Sub ShutterStopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShutterStopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShutterStopToolStripMenuItem.Click
         Dome_TopLevel_Command.myDomeShutterStop_Top()
     End Sub
 
-    Private Sub GoToToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GoToToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GoToToolStripMenuItem.Click
         GoToList()
     End Sub
 

@@ -63,7 +63,7 @@ Partial Public Class MiveViaMain
         myDome.MyDomeSyncWithWind()
     End Sub
 
-    Private Sub CheckBox_Weather_Protect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Weather_Protect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Weather_Protect.CheckedChanged
 
         ' The setting is always kept on the weather object and is pushed to the card only when a
         ' card is present.
@@ -74,7 +74,7 @@ Partial Public Class MiveViaMain
 
     End Sub
 
-    Private Sub CheckBox_Wind_Sync_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Wind_Sync_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Wind_Sync.CheckedChanged
         If (MiveViaUSB_cardExists_Top(myDome.card)) Then
             myDome.card.WindSync = CheckBox_Wind_Sync.CheckState
         End If
@@ -113,7 +113,7 @@ Partial Public Class MiveViaMain
 
     End Sub
 
-    Private Sub Button_PowerOnOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_PowerOnOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_PowerOnOff.Click
 
 
         Dim pu_status As Boolean
@@ -138,20 +138,20 @@ Partial Public Class MiveViaMain
     End Sub
 
 
-    Private Sub Button_ScriptClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_ScriptClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_ScriptClear.Click
         ScriptListBox.Text = ""
         Script.m_Script.Clear()
 
     End Sub
 
-    Private Sub Button_Script_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Script_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Script_Run.Click
         ' The script is saved first, so the run uses exactly the text in the editor.
         Script.ScriptSave(ScriptName.Text, ScriptListBox.Text)
         ExecuteScript(ScriptName.Text)
 
     End Sub
 
-    Private Sub ScriptName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ScriptName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScriptName.SelectedIndexChanged
         Dim Line As DomeScriptProcesor.TScriptLine
         ScriptListBox.Text = ""
         Script.m_Script.Clear()
@@ -168,12 +168,12 @@ Partial Public Class MiveViaMain
 
     End Sub
 
-    Private Sub ButtonScript_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonScript_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonScript_Save.Click
         Script.ScriptSave(ScriptName.Text, ScriptListBox.Text)
 
     End Sub
 
-    Private Sub Button_Add_Line_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Add_Line_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Add_Line.Click
         Dim Lin As String
         Lin = ComboBox_Script_Command.Text & " " & ComboBoxScript_Parameter1.Text & " " & ComboBoxScript_Parameter2.Text
 
@@ -181,7 +181,7 @@ Partial Public Class MiveViaMain
 
     End Sub
 
-    Private Sub ComboBox_Script_Command_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox_Script_Command_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_Script_Command.SelectedIndexChanged
         ' Parameters are cleared so values from the previous command are not carried over.
         ComboBoxScript_Parameter1.Text = ""
         ComboBoxScript_Parameter2.Text = ""

@@ -578,9 +578,9 @@ Public Class Weather
         Dim c As Double = 243.5
         Dim d As Double = 440.8
         Dim e As Double = 19.48
-        tempVal = c * Log(a * Exp(b * Htemp / (RH + c)) * RH)
+        tempVal = c * Math.Log(a * Exp(b * Htemp / (Htemp + c)) * RH)
         tempVal -= d
-        tempVal /= e - Log(a * Exp(b * Htemp / (Htemp + c)) * RH)
+        tempVal /= e - Math.Log(a * Exp(b * Htemp / (Htemp + c)) * RH)
         s_DevPoint = Round((tempVal * 100)) / 100 & " °C"
         Return tempVal
     End Function

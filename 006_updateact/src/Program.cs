@@ -1,7 +1,7 @@
 using System;
 
 using System.Runtime.InteropServices;
-using DCMlib;
+using DCMClass = DCMlib_v2_0.DCMClass_v2_0;
 using System.IO;
 
 namespace update_act

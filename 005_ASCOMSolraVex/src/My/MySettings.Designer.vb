@@ -1915,6 +1915,18 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.dome-vendor.example/MiveViaDriverVersion.txt")>  _
+        Public Property Def_Check_ForUpdates_Site() As String
+            Get
+                Return CType(Me("Def_Check_ForUpdates_Site"),String)
+            End Get
+            Set
+                Me("Def_Check_ForUpdates_Site") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("0")>  _
         Public Property Def_CloseShutter_Automatically_TimeInHours() As Double
             Get
@@ -2443,6 +2455,30 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("poczta.top100.net.pl")>  _
+        Public Property Def_Reg_SmtpHost() As String
+            Get
+                Return CType(Me("Def_Reg_SmtpHost"),String)
+            End Get
+            Set
+                Me("Def_Reg_SmtpHost") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("587")>  _
+        Public Property Def_Reg_SmtpPort() As Integer
+            Get
+                Return CType(Me("Def_Reg_SmtpPort"),Integer)
+            End Get
+            Set
+                Me("Def_Reg_SmtpPort") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
         Public Property Def_SideOfPier_From_Diagram() As Boolean
             Get
@@ -2525,4 +2561,17 @@ Namespace My
             End Set
         End Property
     End Class
+End Namespace
+
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.ASCOM.SolraVex.My.MySettings
+            Get
+                Return Global.ASCOM.SolraVex.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
