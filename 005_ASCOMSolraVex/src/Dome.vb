@@ -597,14 +597,14 @@ VBSTelescopeConnectError:
     Function Dome_ScopeAlt() As Double
         Dome_ScopeAlt = 0.0
         If myDome.m_scope Is Nothing = False Then
-            Return (myDome.m_scope.Dec)
+            Return (myDome.m_scope.Alt)
         End If
     End Function
 
     Function Dome_ScopeAz() As Double
         Dome_ScopeAz = 0.0
         If myDome.m_scope Is Nothing = False Then
-            Return (myDome.m_scope.Dec)
+            Return (myDome.m_scope.Az)
         End If
     End Function
 
