@@ -180,9 +180,10 @@ Module Dome_TopLevel_Command
             Pause(50)
             StartTime = myDome.card.CardState_Current
             ' This first loop waits, without pausing, until the card leaves DomeStop, meaning
-            ' the GoTo has actually started. Without it, the loop below would end at once
-            ' because the dome is still stopped when the command is sent.
-            Do While (myDome.card.DomeState = CardIo.TDomeState.DomeStop)
+            ' the GoTo has actually started, or the GoTo is refused with an error. Without it,
+            ' the loop below would end at once because the dome is still stopped when the
+            ' command is sent.
+            Do While (myDome.card.DomeState = CardIo.TDomeState.DomeStop) And myDome.errorNumber = 0
                 EndTime = myDome.card.CardState_Current
                 myDome.MiveViaMainForm.DisplayDomeGlobalInfo()
                 myDome.DomeCommandProcesor()

@@ -311,7 +311,7 @@ L2:
         ' its value.
         Try
             myDome.Points.MapPointsRelaseMemory()
-            myDome.Points = Nothing
+            myDome.Points = New Class_DomeMapPoints
         Catch ex As Exception
 
         End Try

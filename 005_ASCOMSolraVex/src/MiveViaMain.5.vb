@@ -452,6 +452,7 @@ Partial Public Class MiveViaMain
 
                 If Math.Abs(CCWCounter - myDome.CounterMoveStart) < My.Settings.Def_RotateMinDelta Then
                     myDome.DomeAction = CardIo.TAction.DomeStop
+                    myDome.DomeCommandProcesor()
                     myDome.errorNumber = 100 '"Dome Rotate To Slow"
                     Log.AddToLog(Log.TLogEntryType.DomeError, myDome.DomeAzCounter, myDome.errorNumber & "-Dome Rotate To Slow")
                     myDomeShutterStop_Top()
