@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The host's part: an ASCOM client program that loads the dome driver, as a planetarium or an
-''' observatory program would. "register" / "unregister" do what the installer does; otherwise each
+''' observatory program would. "register" / "unregister" do what the installer does, "profile
+''' Name=Value ..." writes the driver's ASCOM profile as the platform's tools do; otherwise each
 ''' argument names an IDome member ("Azimuth", "Park", "Connected=True", "SlewToAzimuth=120"), called
 ''' in order with its result printed, and then the driver's main window runs until it is closed.
 ''' </summary>
@@ -15,6 +16,14 @@ Module Program
             Case "unregister"
                 ASCOM.SolraVex.Dome.UnregisterASCOM(GetType(ASCOM.SolraVex.Dome))
                 Console.WriteLine("unregistered")
+                Return 0
+            Case "profile"
+                ' Writes Name=Value pairs into the driver's ASCOM profile, as the platform's profile
+                ' tools do; the driver loads them at its next start.
+                Dim p As New ASCOM.Helper.Profile With {.DeviceTypeV = "Dome"}
+                For Each arg As String In args.Skip(1)
+                    p.WriteValue("ASCOM.SolraVex.Dome", arg.Split("="c)(0), arg.Substring(arg.IndexOf("="c) + 1))
+                Next
                 Return 0
         End Select
 

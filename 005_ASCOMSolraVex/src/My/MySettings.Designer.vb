@@ -620,12 +620,12 @@ Namespace My
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("2")>  _
-        Public Property Def_telescopeWakeUpPause() As Integer
+        Public Property Def_TelescopeWakeUpPause() As Integer
             Get
-                Return CType(Me("Def_telescopeWakeUpPause"),Integer)
+                Return CType(Me("Def_TelescopeWakeUpPause"),Integer)
             End Get
             Set
-                Me("Def_telescopeWakeUpPause") = value
+                Me("Def_TelescopeWakeUpPause") = value
             End Set
         End Property
         

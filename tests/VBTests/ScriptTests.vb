@@ -1,0 +1,84 @@
+Imports ASCOM.SolraVex
+
+''' <summary>Scripts written, saved, loaded and run on the main window's Scripts tab.</summary>
+Public Class ScriptTests
+
+    <Fact>
+    Public Sub ScriptSavedLoadedAndRunMovesTheDomeAndSwitchesTheRelay()
+        Connect()
+        UI(Sub()
+               Dim m As MiveViaMain = myDome.MiveViaMainForm
+               Directory.CreateDirectory(Settings.Def_Script_Directory)
+               Try
+                   m.ScriptName.Text = "My Script 1"
+                   m.ScriptListBox.Text = "GoTo 200" & vbCrLf & "Relay Light On" & vbCrLf
+                   m.ButtonScript_Save.PerformClick()
+                   Assert.True(File.Exists(Path.Combine(Settings.Def_Script_Directory, "My Script 1.txt")))
+
+                   m.Button_ScriptClear.PerformClick()
+                   m.ScriptName.SelectedItem = "My Script 1"
+                   Assert.Equal({"GoTo 200", "Relay Light On"}, m.ScriptListBox.Lines.Where(Function(l) l <> "").Select(Function(l) l.Trim))
+
+                   m.Button_Script_Run.PerformClick()
+                   Assert.InRange(Dome.Azimuth, 199.0, 201.0)
+                   Assert.Equal(CheckState.Checked, myDome.RelayState("Light"))
+               Finally
+                   myDome.RelayOnOff("Light", CheckState.Unchecked)
+               End Try
+           End Sub)
+        Assert.Empty(Messages)
+    End Sub
+
+    ''' <summary>
+    ''' The line rules: a line of one word is a command alone, words are split at single spaces,
+    ''' commands and On/Off match in any case, and an unknown command is passed over.
+    ''' </summary>
+    <Fact>
+    Public Sub ScriptLinesParseAndUnknownCommandsArePassedOver()
+        Connect()
+        UI(Sub()
+               Directory.CreateDirectory(Settings.Def_Script_Directory)
+               Try
+                   File.WriteAllLines(Path.Combine(Settings.Def_Script_Directory, "My Script 2.txt"),
+                                      {"Jump 90", "goto 250", "Stop", "relay Fan on", "Wait 1"})
+                   Dim t As Date = Now
+                   Dome_TopLevel_Command.ExecuteScript("My Script 2")
+                   Assert.True(Now.Subtract(t).TotalSeconds >= 1)
+                   Assert.InRange(Dome.Azimuth, 249.0, 251.0)
+                   Assert.Equal(CheckState.Checked, myDome.RelayState("Fan"))
+                   Assert.Equal("", myDome.MiveViaMainForm.CurrentScriptName.Text)
+               Finally
+                   myDome.RelayOnOff("Fan", CheckState.Unchecked)
+               End Try
+           End Sub)
+        Assert.Empty(Messages)
+    End Sub
+
+    ''' <summary>A script named after an event runs when the event happens; an empty one does not.</summary>
+    <Fact>
+    Public Sub EventScriptRunsWhenItsRelayIsSwitched()
+        Connect()
+        UI(Sub()
+               Dim m As MiveViaMain = myDome.MiveViaMainForm
+               Directory.CreateDirectory(Settings.Def_Script_Directory)
+               Dim onScript As String = Path.Combine(Settings.Def_Script_Directory, "Light On.txt")
+               Dim offScript As String = Path.Combine(Settings.Def_Script_Directory, "Light Off.txt")
+               Try
+                   File.WriteAllLines(onScript, {"Relay Rel1 On"})
+                   File.WriteAllText(offScript, "")
+                   m.Relay7.Checked = True
+                   Assert.Equal(CheckState.Checked, myDome.RelayState("Rel1"))
+                   File.WriteAllLines(onScript, {"Relay Rel1 Off"})
+                   m.Relay7.Checked = False
+                   Assert.Equal(CheckState.Checked, myDome.RelayState("Rel1"))
+               Finally
+                   File.Delete(onScript)
+                   File.Delete(offScript)
+                   myDome.RelayOnOff("Light", CheckState.Unchecked)
+                   myDome.RelayOnOff("Rel1", CheckState.Unchecked)
+               End Try
+           End Sub)
+        Assert.Empty(Messages)
+    End Sub
+
+End Class
