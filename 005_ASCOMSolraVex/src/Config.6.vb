@@ -287,8 +287,9 @@ Partial Public Class Config
     Private Sub Def_WeatherScanInterval_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Def_WeatherScanInterval.TextChanged
         If Not myDome.m_Weather Is Nothing Then
             ' The interval is applied to the running weather object straight away, and the flag is
-            ' marked only when that object exists. An empty masked box makes CInt throw.
-            myDome.m_Weather.RefreshInterval = CInt(Def_WeatherScanInterval.Text)
+            ' marked only when that object exists. While TextChanged runs, Mono's masked box still
+            ' shows its prompt characters ("5__", or "___" when its mask is set), so Val reads the number.
+            myDome.m_Weather.RefreshInterval = CInt(Val(Def_WeatherScanInterval.Text))
             zn_DefUpdated = True
         End If
     End Sub

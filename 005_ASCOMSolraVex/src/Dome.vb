@@ -312,15 +312,17 @@ Public Class Dome
         If (myDome.MiveViaMainForm Is Nothing) Then Exit Sub
         Log.AddToASCOMLog("Sub", "OpenShutter", "None")
         Dome_TopLevel_Command.myDomeShutterOpen_Top()
-        Wait_For_Shutter_State(CardIo.TShutterState.ShutterIsOpen)
+        ' An open refused on bad weather (error 103) leaves the shutter closed: nothing to wait for.
+        If myDome.errorNumber <> 103 Then Wait_For_Shutter_State(CardIo.TShutterState.ShutterIsOpen)
     End Sub
 
     Public Sub Park() Implements ASCOM.Interface.IDome.Park
         If (myDome.MiveViaMainForm Is Nothing) Then Exit Sub
         Log.AddToASCOMLog("Sub", "Park", "None")
         myDome.MiveViaMainForm.MyDomeGoTo(My.Settings.Def_DomeParkPosition)
-        ' Blocks the caller until the dome reports it is at the park position.
-        While (myDome.GetDomeAtpark = False)
+        ' Blocks the caller until the dome reports it is at the park position, or the GoTo
+        ' was refused or stopped with an error.
+        While (myDome.GetDomeAtpark = False) And myDome.errorNumber = 0
             ScreenRefresh()
         End While
         ' Being at park can be reported before the motor has stopped, so the dome is also

@@ -304,6 +304,7 @@ L2:
             myDome.m_Weather.Dispose()
         End If
         myDome.m_scope = Nothing
+        myDome.TelescopeConnectState = False
         myDome.m_Weather = Nothing
         myDome.DomeIsConnected = False
 

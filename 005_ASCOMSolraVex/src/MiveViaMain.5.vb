@@ -363,8 +363,9 @@ Partial Public Class MiveViaMain
 
 
                     ' Skipping closed and closing states keeps repeated passes from reissuing
-                    ' the close command.
-                    If (myDome.m_Weather.AllowOpenShutter = False) And (myDome.card.ShutterState <> CardIo.TShutterState.ShutterIsClose) And (myDome.card.ShutterState <> CardIo.TShutterState.ShutterIsClosing) Then
+                    ' the close command. While the bad-weather counter runs (stGoToBad) the shutter
+                    ' stays open: it closes when the counter reaches Def_Weather_GoToBadWeatherCounter_Max.
+                    If (myDome.m_Weather.AllowOpenShutter = False) And (myDome.m_Weather.GetWeatherCondition <> Weather.TWeatherCondition.stGoToBad) And (myDome.card.ShutterState <> CardIo.TShutterState.ShutterIsClose) And (myDome.card.ShutterState <> CardIo.TShutterState.ShutterIsClosing) Then
                         ' close shutter..
                         Log.AddToLog(Log.TLogEntryType.Shutter_1_Close, myDome.DomeAzCounter, "Close Shutter On Bad Weather")
                         myDomeShutterClose_Top()

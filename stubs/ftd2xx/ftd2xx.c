@@ -9,18 +9,20 @@
    Packet in: 'D' 'C' command arg1 arg2 xor-of-the-five. Answer: acknowledge byte (0 accepted,
    1 bad header or checksum, 2 unknown command, 3 in standby), then for reading commands N-1 data
    bytes, low byte first, and their xor. Readings nothing sets are fixed values. A rotation moves
-   the counters by up to 10 steps on each following packet, with output bit 0 (CCW) or 1 (CW) on,
-   until its steps are done. */
+   the counters at 10 steps a second (CCW up, CW down), as the following packets find them, with
+   output bit 0 (CCW) or 1 (CW) on, until its steps are done. */
 #include <stdint.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
+#include <time.h>
 
 typedef uint32_t U;
 typedef struct {
     uint8_t q[64], in[6];
     int nq, nin, cnt, ext, rot, st, sb;
     int16_t an[2];
+    double t;                           /* time the rotation reached the counters */
     uint64_t dig;                       /* digital word: outputs at bit = channel, relays from bit 20 */
     uint16_t r[256];                    /* values kept by setting commands, by command byte */
 } Card;
@@ -37,13 +39,17 @@ static const uint8_t getters[][4] = {
     {0x40, 0x34, 0x41, 5}, {0x59, 0x47, 0x48, 5}, {0x54, 0x53, 0, 3}, {0x56, 0x55, 0, 3},
     {0x58, 0x57, 0, 3}, {0x5E, 0x5D, 0, 2}, {0x61, 0x60, 0, 3}, {0x66, 0x65, 0, 2},
     {0x68, 0x67, 0, 2}, {0x6A, 0x69, 0, 2}, {0x6C, 0x6D, 0, 2}, {0x3C, 0x2C, 0, 2}, {0x3B, 0x2E, 0, 2}};
+static const uint8_t rev[] = {0, 8, 4, 12, 2, 10, 6, 14, 1, 9, 5, 13, 3, 11, 7, 15};
 static const char setters[] = "\x0B\x0C\x0D\x32\x33\x3F\x34\x41\x47\x48\x53\x55\x57\x5D\x60\x63\x64\x65\x67\x69\x6D";
+
+static double now(void) { struct timespec t; clock_gettime(CLOCK_MONOTONIC, &t); return t.tv_sec + t.tv_nsec / 1e9; }
 
 static void rotate(Card *c, int steps)
 {
+    c->t = now();
     c->st = c->cnt;
     c->rot = steps;
-    c->dig = (c->dig & ~3ull) | (steps > 0 ? 2 : steps < 0 ? 1 : 0);
+    c->dig = (c->dig & ~3ull) | (steps > 0 ? 1 : steps < 0 ? 2 : 0);
 }
 
 static void packet(Card *c, const uint8_t *p)
@@ -55,7 +61,8 @@ static void packet(Card *c, const uint8_t *p)
     float f = 0;
 
     if (c->rot) {
-        int d = c->rot > 10 ? 10 : c->rot < -10 ? -10 : c->rot;
+        int n = (int)((now() - c->t) * 10), d = c->rot > n ? n : c->rot < -n ? -n : c->rot;
+        c->t += abs(d) / 10.0;
         c->cnt += d;
         c->ext += d;
         if (!(c->rot -= d)) c->dig &= ~3ull;
@@ -77,8 +84,8 @@ static void packet(Card *c, const uint8_t *p)
         case 0x05: c->dig |= bit; break;
         case 0x06: c->dig |= 0xFF; break;
         case 0x07: r = c->dig >> (a & 63) & 1, n = 2; break;
-        case 0x08: r = c->dig, n = 5; break;
-        case 0x43: r = c->dig, n = 6; break;
+        case 0x08: r = (c->dig & 0xF9) << 16 | (c->dig & 2) << 17 | (c->dig & 4) << 15, n = 5; break;  /* 1.x word: outputs 1-8 from bit 16, 2 and 3 crossed */
+        case 0x43: r = (c->dig & ~0xF0ull) | (uint64_t)rev[c->dig >> 4 & 15] << 4, n = 6; break;  /* 2.0 word: outputs 5-8 at bits 7-4 */
         case 0x1C: c->dig = (c->dig & ~(0xFFull << 20)) | (uint64_t)a << 20; break;
         case 0x1D: c->dig &= ~(1ull << ((a + 20) & 63)); break;
         case 0x1E: c->dig |= 1ull << ((a + 20) & 63); break;
@@ -86,8 +93,8 @@ static void packet(Card *c, const uint8_t *p)
         case 0x0A: c->cnt = 0; break;
         case 0x30: r = (U)c->ext, n = 5; break;
         case 0x31: c->ext = 0; break;
-        case 0x0E: rotate(c, -(uint16_t)v); break;
-        case 0x0F: rotate(c, (uint16_t)v); break;
+        case 0x0E: rotate(c, (uint16_t)v); break;
+        case 0x0F: rotate(c, -(uint16_t)v); break;
         case 0x35: case 0x62: rotate(c, (int16_t)c->r[0x57] - c->cnt); break;  /* to the home position */
         case 0x5A: c->rot = 0, c->dig &= ~3ull; break;      /* stop */
         case 0x5B: r = (uint16_t)c->st, n = 3; break;

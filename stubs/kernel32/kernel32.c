@@ -1,6 +1,7 @@
 /* Stand-in for the Windows kernel32 call GetPrivateProfileStringA, as Weather.ReadINI declares it:
-   reads the INI file, finds the section and the key without regard to case, and copies the value, or
-   the default when either is missing, into the buffer, cut to size - 1 bytes and ended with a nul.
+   reads the INI file, finds the section and the key without regard to case, and copies the value, less
+   any quotes around it, or the default when either is missing, into the buffer, cut to size - 1 bytes
+   and ended with a nul.
    Returns the length copied. Built with gcc into libkernel32.so beside each assembly. */
 #include <ctype.h>
 #include <stdio.h>
@@ -32,7 +33,14 @@ int GetPrivateProfileStringA(const char *section, const char *key, const char *d
         } else if (in && (eq = strchr(s, '=')) != NULL) {
             *eq = 0;
             if (strcasecmp(trim(s), key) == 0) {
-                value = trim(eq + 1);
+                s = trim(eq + 1);
+                n = (int)strlen(s);
+                /* A value in quotes comes back without them. */
+                if (n >= 2 && (*s == '"' || *s == '\'') && s[n - 1] == *s) {
+                    s[n - 1] = 0;
+                    s++;
+                }
+                value = s;
                 break;
             }
         }

@@ -1,33 +1,113 @@
 Imports ASCOM.SolraVex
 
-''' <summary>The USB cards v1.1 and v2.0, found and driven through the FTDI stand-in (stubs/ftd2xx).</summary>
+''' <summary>
+''' The USB cards v1.1 (DCMlib) and v2.0 (DCMlib_v2_0), found and driven through the FTDI stand-in
+''' (stubs/ftd2xx, which reads its FTD2XX_* environment on every call).
+''' </summary>
 Public Class CardTests
 
     <Fact>
-    Public Sub CardV11IsFoundAndDriven()
-        Environment.SetEnvironmentVariable("FTD2XX_DESCRIPTION", "MiveViaUSB Card")
-        UI(Sub() Settings.Def_Card_Name = "MiveViaUSB v1.1")
+    Public Sub CardV11IsFoundAndSwitchesAndSlews()
+        WithCard("MiveViaUSB v1.1", "MiveViaUSB Card", 1,
+                 Sub()
+                     Assert.Equal(CardIo.TCardTypes.stMiveViaUSBCard_v11, myDome.card.CardType)
+                     SwitchAndSlew("Light")
+                 End Sub)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub CardV20IsFoundAndSwitchesAndSlews()
+        WithCard("MiveViaUSB v2.0", "MiveViaUSB Card v2", 1,
+                 Sub()
+                     Assert.Equal(CardIo.TCardTypes.stMiveViaUSBCard_v20, myDome.card.CardType)
+                     SwitchAndSlew("Fan")
+                 End Sub)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub NoCardOfTheTypeLeavesTheDomeNotConnected()
+        ' no device; only a v2.0 card for the v1.1 type; no device for the v2.0 type
+        For Each c In {({"MiveViaUSB v1.1", "MiveViaUSB Card", "0", "v1.1"}),
+                       ({"MiveViaUSB v1.1", "MiveViaUSB Card v2", "1", "v1.1"}),
+                       ({"MiveViaUSB v2.0", "MiveViaUSB Card v2", "0", "v2.0"})}
+            WithCard(c(0), c(1), CInt(c(2)), Sub() Assert.False(Dome.Connected))
+            Assert.Equal("ASCOM.SolraVex: MiveViaUSBCard " & c(3) & " is not Connected", Assert.Single(Messages))
+            Messages.Clear()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub StandbyRefusesMovesUntilPowerIsBackOn()
+        WithCard("MiveViaUSB v2.0", "MiveViaUSB Card v2", 1,
+                 Sub()
+                     Dim Az As Double = Dome.Azimuth
+                     Dim Main As MiveViaMain = myDome.MiveViaMainForm
+                     Main.Button_PowerOnOff.PerformClick()
+                     WaitFor(Function() Main.LabelCurrentDomePosition.Text = "StandBy", 10)
+                     Dome.SlewToAzimuth((Az + 10) Mod 360)
+                     myDome.Pause(500)
+                     Assert.Equal(Az, Dome.Azimuth)
+                     Main.Button_PowerOnOff.PerformClick()
+                     Dome.SlewToAzimuth((Az + 10) Mod 360)
+                     Assert.InRange((Dome.Azimuth - Az + 360) Mod 360, 9.0, 11.0)
+                 End Sub)
+        Assert.Empty(Messages)
+    End Sub
+
+    ''' <summary>A relay on and off, read back from the card, then a slew, as an ASCOM client does it.</summary>
+    Private Shared Sub SwitchAndSlew(ByVal Relay As String)
+        Assert.True(Dome.Connected)
+        Dome.CommandString(Relay & "On")
+        WaitFor(Function() CBool(CallByName(Dome, Relay, CallType.Get)), 10)
+        Dome.CommandString(Relay & "Off")
+        WaitFor(Function() Not CBool(CallByName(Dome, Relay, CallType.Get)), 10)
+        Dim Az As Double = (Dome.Azimuth + 30) Mod 360
+        Dome.SlewToAzimuth(Az)
+        Assert.InRange(Dome.Azimuth, Az - 1, Az + 1)
+        Assert.False(Dome.Slewing)
+    End Sub
+
+    ''' <summary>
+    ''' Connects with the card type and the given FTDI devices, runs the action on the UI thread,
+    ''' then disconnects and puts the settings and the connection back.
+    ''' </summary>
+    Private Shared Sub WithCard(ByVal CardName As String, ByVal Description As String, ByVal Devices As Integer, ByVal Action As Action)
+        Dim Saved() As Object = Nothing, WasConnected As Boolean
+        UI(Sub() WasConnected = Dome.Connected)
+        Disconnect()
+        Environment.SetEnvironmentVariable("FTD2XX_DESCRIPTION", Description)
+        Environment.SetEnvironmentVariable("FTD2XX_DEVICES", CStr(Devices))
+        UI(Sub()
+               NativeBesideLibraries()
+               Saved = {Settings.Def_DomeAzCounterFor360, Settings.Def_Dome_Counter_Az, Settings.Def_Dome_Counter_Rotate, Settings.Def_DomeAzCounter_DomeWay}
+               Settings.Def_Card_Name = CardName
+               ' one count a degree, as the default Def_CounterScale has it
+               Settings.Def_DomeAzCounterFor360 = 360
+           End Sub)
         Try
-            NativeBesideLibraries()
-            File.WriteAllText("DCM.log", "")
             Connect()
-            Console.WriteLine(File.ReadAllText("DCM.log"))
-            UI(Sub()
-                   Console.WriteLine("type " & myDome.card.CardType.ToString & " connected " & myDome.DomeIsConnected & " exists " & myDome.card.CardExists & " err " & myDome.card.ErrorNumber)
-                   Console.WriteLine(String.Join(" | ", Messages))
-                   Dome.CommandString("LightOn")
-                   WaitFor(Function() Dome.Light, 5)
-                   Console.WriteLine("light " & Dome.Light)
-                   Dome.SlewToAzimuth(120)
-                   Console.WriteLine("az " & Dome.Azimuth & " slewing " & Dome.Slewing & " err " & myDome.card.ErrorNumber)
-               End Sub)
+            UI(Action)
         Finally
             Disconnect()
-            UI(Sub() Settings.Def_Card_Name = "Simulator")
+            Environment.SetEnvironmentVariable("FTD2XX_DESCRIPTION", Nothing)
+            Environment.SetEnvironmentVariable("FTD2XX_DEVICES", Nothing)
+            UI(Sub()
+                   Settings.Def_Card_Name = "Simulator"
+                   Settings.Def_DomeAzCounterFor360 = Saved(0)
+                   Settings.Def_Dome_Counter_Az = Saved(1)
+                   Settings.Def_Dome_Counter_Rotate = Saved(2)
+                   Settings.Def_DomeAzCounter_DomeWay = Saved(3)
+               End Sub)
+            If WasConnected Then Connect()
         End Try
     End Sub
 
-    ''' <summary>The test runner shadow-copies the libraries, away from libftd2xx.so; Mono looks beside them.</summary>
+    ''' <summary>
+    ''' The test runner shadow-copies the assemblies; Mono looks for libftd2xx.so beside the
+    ''' libraries that import it.
+    ''' </summary>
     Private Shared Sub NativeBesideLibraries()
         For Each t As Type In {GetType(DCMlib.DCMClass), GetType(DCMlib_v2_0.DCMClass_v2_0)}
             Dim f As String = Path.Combine(Path.GetDirectoryName(t.Assembly.Location), "libftd2xx.so")

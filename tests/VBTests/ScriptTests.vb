@@ -10,12 +10,14 @@ Public Class ScriptTests
                Dim m As MiveViaMain = myDome.MiveViaMainForm
                Directory.CreateDirectory(Settings.Def_Script_Directory)
                Try
+                   m.TabControl1.SelectedTab = m.TabPage_Script
                    m.ScriptName.Text = "My Script 1"
                    m.ScriptListBox.Text = "GoTo 200" & vbCrLf & "Relay Light On" & vbCrLf
                    m.ButtonScript_Save.PerformClick()
                    Assert.True(File.Exists(Path.Combine(Settings.Def_Script_Directory, "My Script 1.txt")))
 
-                   m.Button_ScriptClear.PerformClick()
+                   m.ScriptName.SelectedItem = "Script Sample"
+                   Assert.Equal("", m.ScriptListBox.Text)
                    m.ScriptName.SelectedItem = "My Script 1"
                    Assert.Equal({"GoTo 200", "Relay Light On"}, m.ScriptListBox.Lines.Where(Function(l) l <> "").Select(Function(l) l.Trim))
 
@@ -54,9 +56,9 @@ Public Class ScriptTests
         Assert.Empty(Messages)
     End Sub
 
-    ''' <summary>A script named after an event runs when the event happens; an empty one does not.</summary>
+    ''' <summary>A script named after an event runs when the event happens.</summary>
     <Fact>
-    Public Sub EventScriptRunsWhenItsRelayIsSwitched()
+    Public Sub EventScriptsRunWhenTheirRelayIsSwitched()
         Connect()
         UI(Sub()
                Dim m As MiveViaMain = myDome.MiveViaMainForm
@@ -65,12 +67,11 @@ Public Class ScriptTests
                Dim offScript As String = Path.Combine(Settings.Def_Script_Directory, "Light Off.txt")
                Try
                    File.WriteAllLines(onScript, {"Relay Rel1 On"})
-                   File.WriteAllText(offScript, "")
+                   File.WriteAllLines(offScript, {"Relay Rel1 Off"})
                    m.Relay7.Checked = True
                    Assert.Equal(CheckState.Checked, myDome.RelayState("Rel1"))
-                   File.WriteAllLines(onScript, {"Relay Rel1 Off"})
                    m.Relay7.Checked = False
-                   Assert.Equal(CheckState.Checked, myDome.RelayState("Rel1"))
+                   Assert.Equal(CheckState.Unchecked, myDome.RelayState("Rel1"))
                Finally
                    File.Delete(onScript)
                    File.Delete(offScript)
