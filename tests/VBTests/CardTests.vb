@@ -80,7 +80,6 @@ Public Class CardTests
         Environment.SetEnvironmentVariable("FTD2XX_DESCRIPTION", Description)
         Environment.SetEnvironmentVariable("FTD2XX_DEVICES", CStr(Devices))
         UI(Sub()
-               NativeBesideLibraries()
                Saved = {Settings.Def_DomeAzCounterFor360, Settings.Def_Dome_Counter_Az, Settings.Def_Dome_Counter_Rotate, Settings.Def_DomeAzCounter_DomeWay}
                Settings.Def_Card_Name = CardName
                ' one count a degree, as the default Def_CounterScale has it
@@ -102,17 +101,6 @@ Public Class CardTests
                End Sub)
             If WasConnected Then Connect()
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' The test runner shadow-copies the assemblies; Mono looks for libftd2xx.so beside the
-    ''' libraries that import it.
-    ''' </summary>
-    Private Shared Sub NativeBesideLibraries()
-        For Each t As Type In {GetType(DCMlib.DCMClass), GetType(DCMlib_v2_0.DCMClass_v2_0)}
-            Dim f As String = Path.Combine(Path.GetDirectoryName(t.Assembly.Location), "libftd2xx.so")
-            If Not File.Exists(f) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libftd2xx.so"), f)
-        Next
     End Sub
 
 End Class

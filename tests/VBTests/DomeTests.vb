@@ -269,6 +269,7 @@ Public Class DomeTests
                      Assert.Equal(CheckState.Checked, myDome.card.Shutter_1_Stop)
                      Assert.Equal(ASCOM.Interface.ShutterState.shutterOpen, Dome.ShutterStatus)
                      Settings.Def_ShutterSensorDelay = 1
+                     Settings.Def_ShutterMaxOpeningTime = 0
                      m.ButtonShuterOff.PerformClick()
                      Assert.Equal(101, myDome.errorNumber)
                      Assert.Equal(CheckState.Checked, myDome.card.Shutter_1_Stop)

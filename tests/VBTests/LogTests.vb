@@ -33,6 +33,7 @@ Public Class LogTests
         UI(Sub()
                Dim size As Integer = Settings.Def_Log_Max_File_Size
                Try
+                   myDome.MiveViaMainForm.Relay8.Checked = False
                    Dim before As Integer = File.ReadAllLines(ProgramLog).Length
                    Dim beforeAscom As Integer = File.ReadAllLines(AscomLog).Length
                    LogSomething()

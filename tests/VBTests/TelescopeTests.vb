@@ -9,12 +9,6 @@ Public Class TelescopeTests
     ''' <summary>The hub's one mount, as every hub client sees it.</summary>
     Private ReadOnly Mount As New Hub.Telescope
 
-    ''' <summary>The test runner shadow-copies the driver away from libkernel32.so (INI files); Mono looks beside it.</summary>
-    Public Sub New()
-        Dim f As String = Path.Combine(Path.GetDirectoryName(GetType(Weather).Assembly.Location), "libkernel32.so")
-        If Not File.Exists(f) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libkernel32.so"), f)
-    End Sub
-
     <Fact>
     Public Sub SlavedDomeFollowsTheHubTelescopeUntilReleased()
         Mount.SlewToAltAz(100, 30)

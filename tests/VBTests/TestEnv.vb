@@ -101,6 +101,8 @@ Module TestEnv
         Thread.Sleep(1500)
 
         UI(Sub()
+               ' Under Mono a reset takes effect only once a setting has been read.
+               Dim first As String = Settings.Def_Card_Name
                Settings.Reset()
                Settings.Def_Log_FileName = IO.Path.Combine(Dir, "Log.txt")
                Settings.Def_Log_FileName_ASCOM = IO.Path.Combine(Dir, "Log_ASCOM.txt")

@@ -6,12 +6,6 @@ Imports ASCOM.SolraVex
 ''' </summary>
 Public Class WeatherTests
 
-    ''' <summary>The test runner shadow-copies the driver away from libkernel32.so; Mono looks beside it.</summary>
-    Public Sub New()
-        Dim f As String = Path.Combine(Path.GetDirectoryName(GetType(Weather).Assembly.Location), "libkernel32.so")
-        If Not File.Exists(f) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libkernel32.so"), f)
-    End Sub
-
     ''' <summary>Connects with the settings given, runs the body, then disconnects and puts them back.</summary>
     Private Sub WithSettings(ByVal values As Func(Of Dictionary(Of String, Object)), ByVal body As Action)
         Dim old As New Dictionary(Of String, Object)
