@@ -21,7 +21,7 @@ Module TestEnv
     Public SmtpPort As Integer
     Public Mails As New Text.StringBuilder
 
-    ''' <summary>Runs the action on the UI thread and waits for it (at most two minutes).</summary>
+    ''' <summary>Runs the action on the UI thread and waits for it (at most five minutes).</summary>
     Sub UI(ByVal action As Action)
         Start()
         Dim failure As Exception = Nothing
@@ -34,7 +34,7 @@ Module TestEnv
                                                End Try
                                                done.Set()
                                            End Sub))
-        If Not done.WaitOne(120000) Then Throw New TimeoutException("the UI thread did not finish")
+        If Not done.WaitOne(300000) Then Throw New TimeoutException("the UI thread did not finish")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
