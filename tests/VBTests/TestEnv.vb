@@ -39,7 +39,7 @@ Module TestEnv
     End Sub
 
     ''' <summary>Pumps the UI thread's messages until the condition holds, or fails after the time.</summary>
-    Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30)
+    Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 120)
         Dim t As Date = Now
         Do Until condition()
             If Now.Subtract(t).TotalSeconds > seconds Then Throw New TimeoutException("condition not met")

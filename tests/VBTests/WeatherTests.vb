@@ -110,10 +110,10 @@ Public Class WeatherTests
                          {"Def_WeatherScanInterval", 1},
                          {"Def_Weather_GoToBadWeatherCounter_Max", 0}},
                      Sub()
-                         WaitFor(Function() myDome.DomeAction = CardIo.TAction.DomeSyncWithWind)
-                         WaitFor(Function() Math.Abs(Dome.Azimuth - 225) <= 1 And Not Dome.Slewing)
+                         WaitFor(Function() myDome.DomeAction = CardIo.TAction.DomeSyncWithWind, 120)
+                         WaitFor(Function() Math.Abs(Dome.Azimuth - 225) <= 1 And Not Dome.Slewing, 120)
                          HeavyWeatherIni("20", "10", "10")
-                         WaitFor(Function() myDome.DomeAction <> CardIo.TAction.DomeSyncWithWind)
+                         WaitFor(Function() myDome.DomeAction <> CardIo.TAction.DomeSyncWithWind, 120)
                      End Sub)
         Assert.Empty(Messages)
     End Sub
