@@ -269,6 +269,9 @@ Public Class DomeTests
                      Assert.Equal(102, myDome.errorNumber)
                      Assert.Equal(CheckState.Checked, myDome.card.Shutter_1_Stop)
                      Assert.Equal(ASCOM.Interface.ShutterState.shutterOpen, Dome.ShutterStatus)
+                     Settings.Def_ShutterMaxOpeningTime = 0
+                     Dome.CloseShutter()
+                     Assert.Equal(ASCOM.Interface.ShutterState.shutterClosed, Dome.ShutterStatus)
                  End Sub)
         Assert.Empty(Messages)
     End Sub
