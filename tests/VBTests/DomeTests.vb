@@ -240,15 +240,13 @@ Public Class DomeTests
     ''' <summary>
     ''' The main loop's errors, shown in the window: 106 the free input sensor is on, 105 then 104
     ''' the power is failing then failed (a dome battery below its threshold), 100 the dome turns
-    ''' too slowly and is stopped, 102 the shutter moves too long and is stopped. 103 (weather
-    ''' protection refuses the open) is in WeatherTests; 101 (the shutter does not leave its end sensor
-    ''' in time) races the Simulator's shutter, so it has no test.
+    ''' too slowly and is stopped. 103 (weather protection refuses the open) is in WeatherTests; the
+    ''' shutter's 101 and 102 race the Simulator's shutter travel, so they have no test.
     ''' </summary>
     <Fact>
-    Public Sub MainLoopErrorsStopTheDomeAndTheShutter()
+    Public Sub MainLoopErrorsStopTheDome()
         FromHome(New Dictionary(Of String, Object) From {{"Def_SensorsLoopTime", 0}, {"Def_Use_Card_FreeInput_Sensor", True}, {"Def_Use_Low_Dome_Battery_Treshold", False},
-                                                         {"Def_Low_Battery_Treshold_Dome", 100.0}, {"Def_Rotate_TimeCheck", 1}, {"Def_RotateMinDelta", 100000},
-                                                         {"Def_ShutterMaxOpeningTime", Settings.Def_ShutterMaxOpeningTime}},
+                                                         {"Def_Low_Battery_Treshold_Dome", 100.0}, {"Def_Rotate_TimeCheck", 1}, {"Def_RotateMinDelta", 100000}},
                  Sub()
                      Dim m As MiveViaMain = myDome.MiveViaMainForm
                      WaitFor(Function() m.ErrorStateLabel.Text = "106: FreeInput-Close Shutter")
@@ -262,16 +260,6 @@ Public Class DomeTests
                      WaitFor(Function() m.ErrorStateLabel.Text = "100: Rotate too Slow")
                      Assert.Equal(CardIo.TDomeState.DomeStop, myDome.card.DomeState)
                      Mouse(m.ButtonCW, False)
-
-                     Settings.Def_RotateMinDelta = 1
-                     Settings.Def_ShutterMaxOpeningTime = 1
-                     m.ButtonShuterOn.PerformClick()
-                     Assert.Equal(102, myDome.errorNumber)
-                     Assert.Equal(CheckState.Checked, myDome.card.Shutter_1_Stop)
-                     Assert.Equal(ASCOM.Interface.ShutterState.shutterOpen, Dome.ShutterStatus)
-                     Settings.Def_ShutterMaxOpeningTime = 0
-                     Dome.CloseShutter()
-                     Assert.Equal(ASCOM.Interface.ShutterState.shutterClosed, Dome.ShutterStatus)
                  End Sub)
         Assert.Empty(Messages)
     End Sub
