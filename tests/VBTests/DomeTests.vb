@@ -69,12 +69,11 @@ Public Class DomeTests
 
     <Fact>
     Public Sub SlewToAzimuthTurnsTheDomeThere()
-        Connect()
-        UI(Sub()
-               Dome.SlewToAzimuth(120)
-               Assert.InRange(Dome.Azimuth, 119.0, 121.0)
-               Assert.False(Dome.Slewing)
-           End Sub)
+        FromHome(New Dictionary(Of String, Object), Sub()
+                                                         Dome.SlewToAzimuth(120)
+                                                         Assert.InRange(Dome.Azimuth, 119.0, 121.0)
+                                                         Assert.False(Dome.Slewing)
+                                                     End Sub)
         Assert.Empty(Messages)
     End Sub
 
