@@ -247,17 +247,17 @@ namespace DomeMapPoint_Org
 
         /// <summary>
         /// Records where the target azimuth falls along edge T1-T2, as a fraction from T1. For
-        /// example, T1.T_az 10, T2.T_az 20 and T 14 gives 0.4. -1 marks no crossing. Since a
-        /// crossing at an endpoint gives 0 or 1, a vertex can be recorded by two edges.
+        /// example, T1.T_az 10, T2.T_az 20 and T 14 gives 0.4. -1 marks no crossing. A crossing
+        /// at T2 is left to the edge that starts there, so a vertex is recorded once.
         /// </summary>
         private void h_proportion(Point T, Point T1, Point T2)
         {
             double prop = -1.0;
 
-            if ((T1.T_az <= T.T_az) && (T.T_az <= T2.T_az))
+            if ((T1.T_az <= T.T_az) && (T.T_az < T2.T_az))
                 prop = (T.T_az - T1.T_az) / (T2.T_az - T1.T_az);
 
-            if ((T2.T_az <= T.T_az) && (T.T_az <= T1.T_az))
+            if ((T2.T_az < T.T_az) && (T.T_az <= T1.T_az))
                 prop = (1 - (T.T_az - T2.T_az) / (T1.T_az - T2.T_az));
 
             if (prop != -1.0)
@@ -275,10 +275,10 @@ namespace DomeMapPoint_Org
         {
             double prop = -1.0;
 
-            if ((T1.T_alt <= T.T_alt) && (T.T_alt <= T2.T_alt))
+            if ((T1.T_alt <= T.T_alt) && (T.T_alt < T2.T_alt))
                 prop = (T.T_alt - T1.T_alt) / (T2.T_alt - T1.T_alt);
 
-            if ((T2.T_alt <= T.T_alt) && (T.T_alt <= T1.T_alt))
+            if ((T2.T_alt < T.T_alt) && (T.T_alt <= T1.T_alt))
                 prop = (1 - (T.T_alt - T2.T_alt) / (T1.T_alt - T2.T_alt));
 
             if (prop != -1.0)
@@ -429,10 +429,11 @@ namespace DomeMapPoint_Org
                 double d_alt_sol = 0.0;
 
                 // When all three corners share one dome azimuth, no interpolation is needed for
-                // azimuth. d_alt_sol then stays 0.0.
+                // azimuth, and the dome altitude is the telescope altitude as below.
                 if ((points[F].D_az == points[S].D_az) && (points[F].D_az == points[T].D_az))
                 {
                     d_az_sol = points[F].D_az;
+                    d_alt_sol = sol.T_alt;
                 }
                 else
                 {
