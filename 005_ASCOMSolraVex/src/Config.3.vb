@@ -333,6 +333,8 @@ Partial Public Class Config
         Dim Ligne As String
         Dim list As New List(Of String)
         Ligne = ""
+        ' The weather object reads the file; the main window makes it only once it runs.
+        If myDome.m_Weather Is Nothing Then myDome.m_Weather = New Weather()
 
         For Each MyTabControl As Control In (Me.TabControl1.Controls)
 

@@ -1,13 +1,13 @@
 Imports ASCOM.SolraVex
 
 ''' <summary>
-''' The Config window opened from the main window: Save and a new start, Restore Default, the INI
-''' export and import, ASCOM Reg/UnReg; and Help -> Check Updates against a version file.
+''' The Config window opened from the main window: Save and a new start, Restore Default; the INI
+''' export and import opened by a client's SetupDialog; ASCOM Reg/UnReg; and Help -> Check Updates.
 ''' </summary>
 Public Class ConfigTests
 
-    ''' <summary>Does the work on the Config window once the main window's Config button has opened it.</summary>
-    Private Shared Sub InConfig(ByVal work As Action(Of Config))
+    ''' <summary>Does the work on the Config window once the main window's Config button (or the given opener) has opened it.</summary>
+    Private Shared Sub InConfig(ByVal work As Action(Of Config), Optional ByVal open As Action = Nothing)
         Dim failure As Exception = Nothing
         Dim t As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
@@ -25,7 +25,7 @@ Public Class ConfigTests
                                End Try
                            End Sub
         t.Start()
-        myDome.MiveViaMainForm.button_Config.PerformClick()
+        If open Is Nothing Then myDome.MiveViaMainForm.button_Config.PerformClick() Else open()
         t.Dispose()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
@@ -110,7 +110,8 @@ Public Class ConfigTests
 
     <Fact>
     Public Sub ExportedIniFileImportsBack()
-        Connect()
+        ' Opened by a client's SetupDialog, with no main window.
+        Disconnect()
         UI(Sub()
                Dim ini As String = Path.Combine(Dir, "MiveVia_Config.ini")
                InConfig(Sub(f)
@@ -126,7 +127,7 @@ Public Class ConfigTests
                             Assert.True(f.Def_SideOfPier_From_Diagram.Checked)
                             Assert.Equal(ini, f.Def_Load_Save_Config_ToFile.Text)
                             f.Button_Exit.PerformClick()
-                        End Sub)
+                        End Sub, AddressOf Dome.SetupDialog)
                ' Exit asks whether to save the changes; the test answers Cancel.
                Assert.Equal({"Save Settings?"}, MessageTexts())
                Messages.Clear()

@@ -31,7 +31,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("1")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("0.1040161802947125")>  _
         Public Property Def_CounterScale() As Double
             Get
                 Return CType(Me("Def_CounterScale"),Double)
