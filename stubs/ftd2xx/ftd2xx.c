@@ -6,11 +6,15 @@
      FTD2XX_DEVICES      number of devices (default 1; 0 = none connected; at most 8)
      FTD2XX_DESCRIPTION  device description (default "MiveViaUSB Card"; "MiveViaUSB Card v2" for v2.0)
      FTD2XX_COMPORT      COM port number of every device (default 3; -1 = no COM port assigned)
+     FTD2XX_TURN         azimuth counts a turn, for a card not told it (default 3461; a 2.0 card is told)
    Packet in: 'D' 'C' command arg1 arg2 xor-of-the-five. Answer: acknowledge byte (0 accepted,
    1 bad header or checksum, 2 unknown command, 3 in standby), then for reading commands N-1 data
    bytes, low byte first, and their xor. Readings nothing sets are fixed values. A rotation moves
    the counters at 10 steps a second (CCW up, CW down), as the following packets find them, with
-   output bit 0 (CCW) or 1 (CW) on, until its steps are done. */
+   output bit 0 (CCW) or 1 (CW) on, until its steps are done. Inputs, 1 when active, in both
+   digital words: 13 home, at azimuth count 0 and each whole turn from it; 14 and 15 shutter open
+   and closed, at the ends of a 2 s travel that output 4 (1.x cards; 3 on 2.0) drives open and
+   output 3 (4 on 2.0) drives closed, the card turning that output off at the end. */
 #include <stdint.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -23,6 +27,7 @@ typedef struct {
     int nq, nin, cnt, ext, rot, st, sb;
     int16_t an[2];
     double t;                           /* time the rotation reached the counters */
+    double sh, ts;                      /* shutter travel done (0 closed, TRAVEL open), time of it */
     uint64_t dig;                       /* digital word: outputs at bit = channel, relays from bit 20 */
     uint16_t r[256];                    /* values kept by setting commands, by command byte */
 } Card;
@@ -43,6 +48,27 @@ static const uint8_t rev[] = {0, 8, 4, 12, 2, 10, 6, 14, 1, 9, 5, 13, 3, 11, 7, 
 static const char setters[] = "\x0B\x0C\x0D\x32\x33\x3F\x34\x41\x47\x48\x53\x55\x57\x5D\x60\x63\x64\x65\x67\x69\x6D";
 
 static double now(void) { struct timespec t; clock_gettime(CLOCK_MONOTONIC, &t); return t.tv_sec + t.tv_nsec / 1e9; }
+
+#define TRAVEL 2.0
+
+/* Moves the shutter while one of its outputs drives it, to an end, where that output goes off. */
+static void shutter(Card *c)
+{
+    uint64_t o = strstr(desc(), "v2") ? 4 : 8, k = o ^ 12;          /* outputs 3 and 4 */
+    double t = now(), d = ((c->dig & o) != 0) - ((c->dig & k) != 0);
+    c->sh += d * (t - c->ts);
+    c->ts = t;
+    if (c->sh >= TRAVEL) c->sh = TRAVEL, c->dig &= d > 0 ? ~o : ~0ull;
+    if (c->sh <= 0) c->sh = 0, c->dig &= d < 0 ? ~k : ~0ull;
+}
+
+static uint64_t inputs(Card *c)
+{
+    char *s = getenv("FTD2XX_TURN");
+    int turn = c->r[0x47] | c->r[0x48] << 16;
+    if (!turn) turn = s ? atoi(s) : 3461;
+    return (uint64_t)(turn > 0 ? c->cnt % turn == 0 : !c->cnt) << 13 | (uint64_t)(c->sh >= TRAVEL) << 14 | (uint64_t)(c->sh <= 0) << 15;
+}
 
 static void rotate(Card *c, int steps)
 {
@@ -67,6 +93,7 @@ static void packet(Card *c, const uint8_t *p)
         c->ext += d;
         if (!(c->rot -= d)) c->dig &= ~3ull;
     }
+    shutter(c);
     if (p[0] != 0x44 || p[1] != 0x43 || (p[0] ^ p[1] ^ p[2] ^ p[3] ^ p[4]) != p[5]) ack = 1;
     else if (c->sb && cmd != 0x01 && cmd != 0x44 && cmd != 0x46) ack = 3;
     else if (memchr(setters, cmd, sizeof setters - 1) || (cmd >= 0x6E && cmd <= 0x86 && (cmd - 0x6E) % 10 < 5))
@@ -84,8 +111,8 @@ static void packet(Card *c, const uint8_t *p)
         case 0x05: c->dig |= bit; break;
         case 0x06: c->dig |= 0xFF; break;
         case 0x07: r = c->dig >> (a & 63) & 1, n = 2; break;
-        case 0x08: r = (c->dig & 0xF9) << 16 | (c->dig & 2) << 17 | (c->dig & 4) << 15, n = 5; break;  /* 1.x word: outputs 1-8 from bit 16, 2 and 3 crossed */
-        case 0x43: r = (c->dig & ~0xF0ull) | (uint64_t)rev[c->dig >> 4 & 15] << 4, n = 6; break;  /* 2.0 word: outputs 5-8 at bits 7-4 */
+        case 0x08: r = (c->dig & 0xF9) << 16 | (c->dig & 2) << 17 | (c->dig & 4) << 15 | inputs(c), n = 5; break;  /* 1.x word: outputs 1-8 from bit 16, 2 and 3 crossed */
+        case 0x43: r = (c->dig & ~0xF0ull) | (uint64_t)rev[c->dig >> 4 & 15] << 4 | inputs(c), n = 6; break;  /* 2.0 word: outputs 5-8 at bits 7-4 */
         case 0x1C: c->dig = (c->dig & ~(0xFFull << 20)) | (uint64_t)a << 20; break;
         case 0x1D: c->dig &= ~(1ull << ((a + 20) & 63)); break;
         case 0x1E: c->dig |= 1ull << ((a + 20) & 63); break;

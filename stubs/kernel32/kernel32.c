@@ -1,7 +1,7 @@
 /* Stand-in for the Windows kernel32 call GetPrivateProfileStringA, as Weather.ReadINI declares it:
    reads the INI file, finds the section and the key without regard to case, and copies the value, less
    any quotes around it, or the default when either is missing, into the buffer, cut to size - 1 bytes
-   and ended with a nul.
+   and ended with a nul. A Windows path not found as it is is tried with its backslashes as slashes.
    Returns the length copied. Built with gcc into libkernel32.so beside each assembly. */
 #include <ctype.h>
 #include <stdio.h>
@@ -20,10 +20,14 @@ static char *trim(char *s)
 int GetPrivateProfileStringA(const char *section, const char *key, const char *def, char *buf, int size,
                              const char *file)
 {
-    char line[1024], *s, *eq;
+    char line[1024], path[1024], *s, *eq;
     const char *value = def ? def : "";
     int in = 0, n;
-    FILE *f = fopen(file, "r");
+    FILE *f;
+
+    snprintf(path, sizeof path, "%s", file);
+    for (s = path; (s = strchr(s, '\\')) != NULL; ) *s = '/';
+    if ((f = fopen(file, "r")) == NULL) f = fopen(path, "r");
 
     while (f && fgets(line, sizeof line, f)) {
         s = trim(line);

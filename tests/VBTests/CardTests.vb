@@ -56,7 +56,10 @@ Public Class CardTests
         Assert.Empty(Messages)
     End Sub
 
-    ''' <summary>A relay on and off, read back from the card, then a slew, as an ASCOM client does it.</summary>
+    ''' <summary>
+    ''' A relay on and off, read back from the card, then a slew, home, and the shutter opened and
+    ''' closed, as an ASCOM client does it.
+    ''' </summary>
     Private Shared Sub SwitchAndSlew(ByVal Relay As String)
         Assert.True(Dome.Connected)
         Dome.CommandString(Relay & "On")
@@ -67,6 +70,12 @@ Public Class CardTests
         Dome.SlewToAzimuth(Az)
         Assert.InRange(Dome.Azimuth, Az - 1, Az + 1)
         Assert.False(Dome.Slewing)
+        Dome.FindHome()
+        Assert.True(Dome.AtHome)
+        Dome.OpenShutter()
+        Assert.Equal(ASCOM.Interface.ShutterState.shutterOpen, Dome.ShutterStatus)
+        Dome.CloseShutter()
+        Assert.Equal(ASCOM.Interface.ShutterState.shutterClosed, Dome.ShutterStatus)
     End Sub
 
     ''' <summary>
@@ -82,8 +91,9 @@ Public Class CardTests
         UI(Sub()
                Saved = {Settings.Def_DomeAzCounterFor360, Settings.Def_Dome_Counter_Az, Settings.Def_Dome_Counter_Rotate, Settings.Def_DomeAzCounter_DomeWay}
                Settings.Def_Card_Name = CardName
-               ' one count a degree, as the default Def_CounterScale has it
-               Settings.Def_DomeAzCounterFor360 = 360
+               ' no turns counted, whatever ran before
+               Settings.Def_Dome_Counter_Rotate = 0
+               myDome.errorNumber = 0
            End Sub)
         Try
             Connect()
