@@ -4,37 +4,6 @@ Imports System.Reflection
 ''' <summary>The dome's jobs as an ASCOM client and the main window drive them, with the Simulator card.</summary>
 Public Class DomeTests
 
-    ''' <summary>
-    ''' Reconnects with the dome standing at home with no turns counted and the settings given,
-    ''' runs the body, then puts the settings back, disconnects and puts the dome's saved position back.
-    ''' </summary>
-    Private Sub FromHome(ByVal values As Dictionary(Of String, Object), ByVal body As Action)
-        Disconnect()
-        Dim position = Swap(New Dictionary(Of String, Object) From {{"Def_Dome_Counter_Az", 0L}, {"Def_Dome_Counter_Rotate", 0L}})
-        Dim old = Swap(values)
-        Try
-            Connect()
-            UI(body)
-        Finally
-            ' Put back before disconnecting, which saves the settings.
-            Swap(old)
-            Disconnect()
-            Swap(position)
-        End Try
-    End Sub
-
-    ''' <summary>Sets the settings given and returns the values they had.</summary>
-    Private Function Swap(ByVal values As Dictionary(Of String, Object)) As Dictionary(Of String, Object)
-        Dim old As New Dictionary(Of String, Object)
-        UI(Sub()
-               For Each v In values
-                   old(v.Key) = Settings(v.Key)
-                   Settings(v.Key) = v.Value
-               Next
-           End Sub)
-        Return old
-    End Function
-
     ''' <summary>Presses (True) or releases (False) a main window button, which acts on MouseDown and MouseUp.</summary>
     Private Sub Mouse(ByVal button As Control, ByVal down As Boolean)
         GetType(Control).GetMethod(If(down, "OnMouseDown", "OnMouseUp"), BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
@@ -77,12 +46,21 @@ Public Class DomeTests
         Assert.Empty(Messages)
     End Sub
 
+    ''' <summary>After a whole turn the home sensor is still where the dome reads its home azimuth.</summary>
     <Fact>
     Public Sub FindHomeTurnsTheDomeToItsHomeSensor()
+        ' The tests count one count a degree; the settings' own defaults agree the same way.
+        Assert.Equal(360.0, CDbl(Settings.Properties("Def_CounterScale").DefaultValue) * CInt(Settings.Properties("Def_DomeAzCounterFor360").DefaultValue), 6)
         FromHome(NoSettings(), Sub()
                                    Dome.SlewToAzimuth(120)
                                    Assert.False(Dome.AtHome)
                                    Dome.FindHome()
+                                   Assert.True(Dome.AtHome)
+                                   Assert.Equal(Settings.Def_DomeHomePosition, Dome.Azimuth)
+                                   For Each Az In {120, 240, 0}
+                                       Dome.SlewToAzimuth(Az)
+                                   Next
+                                   Assert.Equal(-360, myDome.DomeRotateCounter)
                                    Assert.True(Dome.AtHome)
                                    Assert.Equal(Settings.Def_DomeHomePosition, Dome.Azimuth)
                                End Sub)

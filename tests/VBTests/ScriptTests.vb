@@ -5,7 +5,7 @@ Public Class ScriptTests
 
     <Fact>
     Public Sub ScriptSavedLoadedAndRunMovesTheDomeAndSwitchesTheRelay()
-        Connect()
+        ConnectAtHome()
         UI(Sub()
                Dim m As MiveViaMain = myDome.MiveViaMainForm
                Directory.CreateDirectory(Settings.Def_Script_Directory)
@@ -37,7 +37,7 @@ Public Class ScriptTests
     ''' </summary>
     <Fact>
     Public Sub ScriptLinesParseAndUnknownCommandsArePassedOver()
-        Connect()
+        ConnectAtHome()
         UI(Sub()
                Directory.CreateDirectory(Settings.Def_Script_Directory)
                Try

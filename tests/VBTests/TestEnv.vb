@@ -63,6 +63,43 @@ Module TestEnv
         UI(Sub() Dome.Connected = False)
     End Sub
 
+    ''' <summary>
+    ''' Connects afresh with the dome standing at home with no turns counted, no error left and a new
+    ''' Simulator card (its shutter closed). A test that moves the dome starts here, whatever ran before it.
+    ''' </summary>
+    Sub ConnectAtHome()
+        Disconnect()
+        Swap(New Dictionary(Of String, Object) From {{"Def_Dome_Counter_Az", 0L}, {"Def_Dome_Counter_Rotate", 0L}})
+        UI(Sub() myDome.errorNumber = 0)
+        Connect()
+    End Sub
+
+    ''' <summary>Connects at home with the settings given, runs the body, then puts the settings back and disconnects.</summary>
+    Sub FromHome(ByVal values As Dictionary(Of String, Object), ByVal body As Action)
+        Disconnect()
+        Dim old = Swap(values)
+        Try
+            ConnectAtHome()
+            UI(body)
+        Finally
+            ' Put back before disconnecting, which saves the settings.
+            Swap(old)
+            Disconnect()
+        End Try
+    End Sub
+
+    ''' <summary>Sets the settings given and returns the values they had.</summary>
+    Function Swap(ByVal values As Dictionary(Of String, Object)) As Dictionary(Of String, Object)
+        Dim old As New Dictionary(Of String, Object)
+        UI(Sub()
+               For Each v In values
+                   old(v.Key) = Settings(v.Key)
+                   Settings(v.Key) = v.Value
+               Next
+           End Sub)
+        Return old
+    End Function
+
     ''' <summary>A file in the test folder with the given lines.</summary>
     Function WriteFile(ByVal name As String, ByVal ParamArray lines() As String) As String
         Dim path As String = IO.Path.Combine(Dir, name)
@@ -104,6 +141,11 @@ Module TestEnv
                ' Under Mono a reset takes effect only once a setting has been read.
                Dim first As String = Settings.Def_Card_Name
                Settings.Reset()
+               ' One count a degree, so that the Simulator's turns take seconds.
+               Settings.Def_CounterScale = 1
+               Settings.Def_DomeAzCounterFor360 = 360
+               ' the same turn for the card stand-in, which a 1.x card does not tell
+               Environment.SetEnvironmentVariable("FTD2XX_TURN", "360")
                Settings.Def_Log_FileName = IO.Path.Combine(Dir, "Log.txt")
                Settings.Def_Log_FileName_ASCOM = IO.Path.Combine(Dir, "Log_ASCOM.txt")
                Settings.Def_Script_Directory = IO.Path.Combine(Dir, "Scripts")

@@ -6,28 +6,10 @@ Imports ASCOM.SolraVex
 ''' </summary>
 Public Class WeatherTests
 
-    ''' <summary>Connects with the settings given, runs the body, then disconnects and puts them back.</summary>
+    ''' <summary>Connects from home with the settings given (made once the tests' folder is there), runs the body, then puts them back.</summary>
     Private Sub WithSettings(ByVal values As Func(Of Dictionary(Of String, Object)), ByVal body As Action)
-        Dim old As New Dictionary(Of String, Object)
         Disconnect()
-        UI(Sub()
-               For Each v In values()
-                   old(v.Key) = Settings(v.Key)
-                   Settings(v.Key) = v.Value
-               Next
-           End Sub)
-        Try
-            Connect()
-            UI(body)
-        Finally
-            Disconnect()
-            UI(Sub()
-                   For Each v In old
-                       Settings(v.Key) = v.Value
-                   Next
-                   myDome.errorNumber = 0
-               End Sub)
-        End Try
+        FromHome(values(), body)
     End Sub
 
     Private Function HeavyWeatherIni(ByVal tempIn As String, ByVal tempOut As String, ByVal wind As String) As String
