@@ -91,12 +91,9 @@ Public Class CardTests
         UI(Sub()
                Saved = {Settings.Def_DomeAzCounterFor360, Settings.Def_Dome_Counter_Az, Settings.Def_Dome_Counter_Rotate, Settings.Def_DomeAzCounter_DomeWay}
                Settings.Def_Card_Name = CardName
-               ' no turns counted, whatever ran before
-               Settings.Def_Dome_Counter_Rotate = 0
-               myDome.errorNumber = 0
            End Sub)
         Try
-            Connect()
+            ConnectAtHome()
             UI(Action)
         Finally
             Disconnect()
