@@ -11,8 +11,11 @@
    1 bad header or checksum, 2 unknown command, 3 in standby), then for reading commands N-1 data
    bytes, low byte first, and their xor. Readings nothing sets are fixed values. A rotation moves
    the counters at 10 steps a second (CCW up, CW down), as the following packets find them, with
-   output bit 0 (CCW) or 1 (CW) on, until its steps are done. Inputs, 1 when active, in both
-   digital words: 13 home, at azimuth count 0 and each whole turn from it; 14 and 15 shutter open
+   output bit 0 (CCW) or 1 (CW) on, until its steps are done. With no counted rotation, the dome
+   turns at the same speed while a rotation output is on, as the card classes set and read them:
+   output 1 CCW and 2 CW on 2.0; output 2 CCW and 1 alone CW on 1.x. Inputs, 1 when active, in both
+   digital words: 13 home, within a count of azimuth count 0 and each whole turn from it (a home
+   sensor's arc, where a counted move shortened by the driver's dome inertia ends); 14 and 15 shutter open
    and closed, at the ends of a 2 s travel that output 4 (1.x cards; 3 on 2.0) drives open and
    output 3 (4 on 2.0) drives closed, the card turning that output off at the end. */
 #include <stdint.h>
@@ -67,7 +70,15 @@ static uint64_t inputs(Card *c)
     char *s = getenv("FTD2XX_TURN");
     int turn = c->r[0x47] | c->r[0x48] << 16;
     if (!turn) turn = s ? atoi(s) : 3461;
-    return (uint64_t)(turn > 0 ? c->cnt % turn == 0 : !c->cnt) << 13 | (uint64_t)(c->sh >= TRAVEL) << 14 | (uint64_t)(c->sh <= 0) << 15;
+    int m = abs(turn > 0 ? c->cnt % turn : c->cnt);
+    return (uint64_t)(m <= 1 || m == turn - 1) << 13 | (uint64_t)(c->sh >= TRAVEL) << 14 | (uint64_t)(c->sh <= 0) << 15;
+}
+
+/* Direction the rotation outputs turn the dome: 1 CCW, -1 CW, 0 none. */
+static int drive(Card *c)
+{
+    int a = c->dig & 1, b = c->dig >> 1 & 1;
+    return strstr(desc(), "v2") ? a - b : b ? 1 : -a;
 }
 
 static void rotate(Card *c, int steps)
@@ -86,13 +97,13 @@ static void packet(Card *c, const uint8_t *p)
     int n = 0, ack = 0, i;
     float f = 0;
 
-    if (c->rot) {
-        int n = (int)((now() - c->t) * 10), d = c->rot > n ? n : c->rot < -n ? -n : c->rot;
+    if (c->rot || drive(c)) {
+        int n = (int)((now() - c->t) * 10), d = !c->rot ? drive(c) * n : c->rot > n ? n : c->rot < -n ? -n : c->rot;
         c->t += abs(d) / 10.0;
         c->cnt += d;
         c->ext += d;
-        if (!(c->rot -= d)) c->dig &= ~3ull;
-    }
+        if (c->rot && !(c->rot -= d)) c->dig &= ~3ull;
+    } else c->t = now();
     shutter(c);
     if (p[0] != 0x44 || p[1] != 0x43 || (p[0] ^ p[1] ^ p[2] ^ p[3] ^ p[4]) != p[5]) ack = 1;
     else if (c->sb && cmd != 0x01 && cmd != 0x44 && cmd != 0x46) ack = 3;

@@ -22,6 +22,16 @@ Public Class CardTests
                  Sub()
                      Assert.Equal(CardIo.TCardTypes.stMiveViaUSBCard_v20, myDome.card.CardType)
                      SwitchAndSlew("Fan")
+                     ' The main window's CCW button, held, turns the dome; released, stops it.
+                     Dim Main As MiveViaMain = myDome.MiveViaMainForm, Az As Double = Dome.Azimuth
+                     Mouse(Main.ButtonCCW, True)
+                     WaitFor(Function() (Az - Dome.Azimuth + 360) Mod 360 >= 5, 10)
+                     Mouse(Main.ButtonCCW, False)
+                     myDome.Pause(300)
+                     Az = Dome.Azimuth
+                     myDome.Pause(1000)
+                     Assert.Equal(Az, Dome.Azimuth)
+                     Assert.Equal(0, myDome.errorNumber)
                  End Sub)
         Assert.Empty(Messages)
     End Sub

@@ -4,11 +4,6 @@ Imports System.Reflection
 ''' <summary>The dome's jobs as an ASCOM client and the main window drive them, with the Simulator card.</summary>
 Public Class DomeTests
 
-    ''' <summary>Presses (True) or releases (False) a main window button, which acts on MouseDown and MouseUp.</summary>
-    Private Sub Mouse(ByVal button As Control, ByVal down As Boolean)
-        GetType(Control).GetMethod(If(down, "OnMouseDown", "OnMouseUp"), BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-    End Sub
-
     ''' <summary>
     ''' Under Xvfb the main window is never made active; Windows raises Activated when it shows,
     ''' and the window then takes up the rotate limits.

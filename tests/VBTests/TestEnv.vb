@@ -48,6 +48,11 @@ Module TestEnv
         Loop
     End Sub
 
+    ''' <summary>Presses (True) or releases (False) a main window button, which acts on MouseDown and MouseUp.</summary>
+    Sub Mouse(ByVal button As Control, ByVal down As Boolean)
+        GetType(Control).GetMethod(If(down, "OnMouseDown", "OnMouseUp"), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(button, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
     ''' <summary>Connects the driver as a client does, with the settings saved in its profile.</summary>
     Sub Connect()
         UI(Sub()
