@@ -27,7 +27,6 @@ Public Class CardTests
                      Mouse(Main.ButtonCCW, True)
                      WaitFor(Function() (Az - Dome.Azimuth + 360) Mod 360 >= 5, 10)
                      Mouse(Main.ButtonCCW, False)
-                     myDome.Pause(300)
                      Az = Dome.Azimuth
                      myDome.Pause(1000)
                      Assert.Equal(Az, Dome.Azimuth)
