@@ -77,10 +77,11 @@ namespace update_act
             Int16 temp = 0;
             // The cast is checked, so a negative handle throws OverflowException instead of
             // passing a wrapped value to the driver. A nonzero return is a driver status error;
-            // the tool then skips the port file but still exits with 0.
+            // the tool then skips the port file and exits with 1.
             if (FT_GetComPortNumber(checked((uint)PrimaryHandle), ref temp) != 0)
             {
                 Console.WriteLine(" FT_GetComPortNumber FAILED!");
+                return 1;
             }
             else
             {
