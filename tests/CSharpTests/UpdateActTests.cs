@@ -10,7 +10,7 @@ public class UpdateActTests
     static (int Code, string Output, string Dir) Run(string devices, string port, string args)
     {
         var bin = new DirectoryInfo(AppContext.BaseDirectory);  // tests/CSharpTests/bin/<Config>/net48
-        var exe = Path.GetFullPath(Path.Combine(bin.FullName, "../../../../../006_updateact/src/bin", bin.Parent.Name, "net48/update_act.exe"));
+        var exe = Path.GetFullPath(Path.Combine(bin.FullName, "../../../../../src/update_act/bin", bin.Parent.Name, "net48/update_act.exe"));
         var dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName;
         var psi = new ProcessStartInfo("mono", "\"" + exe + "\" " + args)
             { WorkingDirectory = dir, UseShellExecute = false, RedirectStandardOutput = true };
