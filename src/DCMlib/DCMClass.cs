@@ -1655,7 +1655,7 @@ namespace DCMlib
                     Error = Read((UInt32)FTHandle, ref buf);
                     if (Error == FT_OK)
                     {
-                        Counter = (Int32)(BitConverter.ToInt32(buf, 0));
+                        Counter = BitConverter.ToInt32(buf, 0);
                     }
                 }
                 i--;

@@ -977,7 +977,7 @@ namespace DCMlib_10
                         // The raw byte maps to a version in steps of one tenth, with 1 giving 1.0.
                         // For example, 12 gives (12 - 1) / 10 + 1 = 2.1. A raw byte of 0 gives
                         // 0.9.
-                        p1 = Convert.ToDouble(sFirmwareVersion[0] - 1) / Convert.ToDouble(10) + 1;
+                        p1 = Convert.ToDouble(sFirmwareVersion[0] - 1) / 10 + 1;
                     }
                 }
                 i--;

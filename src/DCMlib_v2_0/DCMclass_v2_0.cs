@@ -434,7 +434,7 @@ namespace DCMlib_v2_0
                                     // No flow control. The Xon/Xoff bytes are passed but unused
                                     // with FT_FLOW_NONE.
                                     Error = FT_SetFlowControl((uint)FTHandle,
-                                        (ushort)FT_FLOW_NONE,
+                                        FT_FLOW_NONE,
                                         (byte)1,
                                         (byte)2);
                                     if (Error == FT_OK)
@@ -497,7 +497,7 @@ namespace DCMlib_v2_0
                                 if (Error == FT_OK)
                                 {
                                     Error = FT_SetFlowControl((uint)FTHandle,
-                                        (ushort)FT_FLOW_NONE,
+                                        FT_FLOW_NONE,
                                         (byte)1,
                                         (byte)2);
                                     if (Error == FT_OK)
