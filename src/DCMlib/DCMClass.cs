@@ -409,8 +409,8 @@ namespace DCMlib
             Stack<Byte[]> Temp = new Stack<Byte[]>();
 
             UInt32 NumDevs = 0;
-            void* ptrBytesReturned = &NumDevs;
-            Error = FT_ListDevices(ptrBytesReturned, null, FT_LIST_NUMBER_ONLY);
+            void* pNumDevices = &NumDevs;
+            Error = FT_ListDevices(pNumDevices, null, FT_LIST_NUMBER_ONLY);
             if (Error == FT_OK)
             {
                 if (NumDevs > 0)
@@ -467,8 +467,8 @@ namespace DCMlib
             Stack<Byte[]> Temp = new Stack<Byte[]>();
 
             UInt32 NumDevs = 0;
-            void* ptrBytesReturned = &NumDevs;
-            Error = FT_ListDevices(ptrBytesReturned, null, FT_LIST_NUMBER_ONLY);
+            void* pNumDevices = &NumDevs;
+            Error = FT_ListDevices(pNumDevices, null, FT_LIST_NUMBER_ONLY);
             if (Error == FT_OK)
             {
                 if (NumDevs > 0)

@@ -920,13 +920,11 @@ namespace DCMlib_v2_0
                 {
                     fixed (byte* pBufferDevicesDescription = pcBufferDevicesDescription)
                     {
-                        // Description and serial buffers are passed in this argument order. The
-                        // string tested below comes from pcBufferDevicesSerialNumber.
-                        Error = FT_GetDeviceInfo(FTHandle, ref DeviceType, ref DeviceID, pBufferDevicesDescription, pBufferDevicesSerialNumber, null);
+                        Error = FT_GetDeviceInfo(FTHandle, ref DeviceType, ref DeviceID, pBufferDevicesSerialNumber, pBufferDevicesDescription, null);
                     }
                 }
                 ASCIIEncoding Encoding = new ASCIIEncoding();
-                String Test = Encoding.GetString(pcBufferDevicesSerialNumber);
+                String Test = Encoding.GetString(pcBufferDevicesDescription);
 
 
                 // The same "v2" test as in FindDevices picks the divisor, so both paths configure
