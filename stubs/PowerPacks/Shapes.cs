@@ -1,5 +1,6 @@
 // Stand-in for the Visual Basic Power Packs line and oval shapes: a ShapeContainer control holds the
-// shapes and draws them, with the properties that Config.4.Designer.vb and SplashScreen1.Designer.vb set.
+// shapes and draws them, with the properties that Config.ProgramTelescopeLayout.Designer.vb and
+// SplashScreen1.Designer.vb set.
 // As with controls, the first shape of the collection lies on top; the pointer takes the cursor of the
 // topmost shape under it.
 using System.Collections.Generic;
