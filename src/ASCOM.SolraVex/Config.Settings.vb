@@ -212,7 +212,7 @@ Partial Public Class Config
                                 Case "System.Long"
                                     Myvalue = CLng(My_CDbl(MyControl.Text))
                                 Case "System.Double"
-                                    Myvalue = CDbl(My_CDbl(MyControl.Text))
+                                    Myvalue = My_CDbl(MyControl.Text)
                                 Case "System.Date"
                                     Myvalue = CDate(MyControl.Text)
                                 Case "System.Boolean"
@@ -223,7 +223,7 @@ Partial Public Class Config
                                 Case Else
                                     MsgBox("Save Settings - Unhandlet settings type", MsgBoxStyle.OkOnly)
                             End Select
-                            My.Settings.Item(Key) = CType(Myvalue, System.Object)
+                            My.Settings.Item(Key) = Myvalue
                         End If
 
                         If IsCheckBox_ch Then
@@ -462,7 +462,7 @@ Partial Public Class Config
                 Case Else
                     MsgBox("Save Settings - Unhandlet settings type", MsgBoxStyle.OkOnly)
             End Select
-            My.Settings.Item(MySettingName) = CType(MyDefaultValue, System.Object)
+            My.Settings.Item(MySettingName) = MyDefaultValue
 
         Next
 

@@ -1418,7 +1418,7 @@ Public Class MiveViaCard_Simulator
 
             ' The return value and CounterAz are refreshed with the counter after this call's
             ' step.
-            CardReadCounter = CInt(Counter)
+            CardReadCounter = Counter
             m_CounterAz = Counter
 
         End If ' If Dome_Command <> TDomeState.DomeStop Then

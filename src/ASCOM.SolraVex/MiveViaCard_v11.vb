@@ -668,7 +668,7 @@ L2:
 
     Public Property GetInputName(ByVal i As Byte) As String
         Get
-            Return CStr(Me.InputName(i))
+            Return Me.InputName(i)
         End Get
         Set(ByVal value As String)
             Me.InputName(i) = value
@@ -677,7 +677,7 @@ L2:
 
     Public Property GetOutputName(ByVal i As Byte) As String
         Get
-            Return CStr(Me.OutputName(i))
+            Return Me.OutputName(i)
         End Get
         Set(ByVal value As String)
             Me.OutputName(i) = value

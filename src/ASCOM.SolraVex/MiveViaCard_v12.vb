@@ -1301,8 +1301,8 @@ End_Function:
 
         If Out(Channel) <> state Then
             Select Case state
-                Case CheckState.Checked : Call CardSetDigitalChannel(CType(Channel, CardIo.TOutRole))
-                Case CheckState.Unchecked : Call CardClearDigitalChannel(CType(Channel, CardIo.TOutRole))
+                Case CheckState.Checked : Call CardSetDigitalChannel(Channel)
+                Case CheckState.Unchecked : Call CardClearDigitalChannel(Channel)
 
             End Select
 

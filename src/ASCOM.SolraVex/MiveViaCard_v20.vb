@@ -1489,7 +1489,7 @@ l2:
     Public ReadOnly Property Multimeter_Temperature_In()
         Get
             Dim temp_in As Single
-            temp_in = CType(Card.ReadTempIn(CType(CardHandler, Integer), MyError.ErrorNum), Single)
+            temp_in = Card.ReadTempIn(CType(CardHandler, Integer), MyError.ErrorNum)
             Return temp_in + My.Settings.Def_Temp_Offset_In
         End Get
     End Property
@@ -1497,7 +1497,7 @@ l2:
     Public ReadOnly Property Multimeter_Temperature_Out()
         Get
             Dim temp_out As Single
-            temp_out = CType(Card.ReadTempOut(CType(CardHandler, Integer), MyError.ErrorNum), Single)
+            temp_out = Card.ReadTempOut(CType(CardHandler, Integer), MyError.ErrorNum)
             Return temp_out + My.Settings.Def_Temp_Offset_Out
         End Get
     End Property
@@ -1506,7 +1506,7 @@ l2:
         Get
             ' Adds the humidity sensor's own temperature offset; a Single plus a Double yields
             ' a Double.
-            Return CType(Card.READTEMPHUM(CType(CardHandler, Integer), MyError.ErrorNum), Single) + CType(My.Settings.Def_Temp_Offset_Humidity, Double)
+            Return Card.READTEMPHUM(CType(CardHandler, Integer), MyError.ErrorNum) + CType(My.Settings.Def_Temp_Offset_Humidity, Double)
         End Get
     End Property
 
@@ -1705,11 +1705,11 @@ l2:
             End If
             ' The closed sensor zeroes both the software count and the card's rotary counter;
             ' the open sensor pins the count to the learned maximum.
-            If CType(Shutter_1_State, CardIo.TShutterState) = CardIo.TShutterState.ShutterIsClose Then
+            If Shutter_1_State = CardIo.TShutterState.ShutterIsClose Then
                 m_shutter_1_counter = 0
                 Card.ResetRotaryCounter1(CType(CardHandler, Integer), MyError.ErrorNum)
             End If
-            If CType(Shutter_1_State, CardIo.TShutterState) = CardIo.TShutterState.ShutterIsOpen Then
+            If Shutter_1_State = CardIo.TShutterState.ShutterIsOpen Then
                 m_shutter_1_counter = m_shutter_1_Counter_MaxValue
             End If
             Return m_shutter_1_counter
@@ -1740,11 +1740,11 @@ l2:
                 m_shutter_2_Counter_MaxValue = m_shutter_2_counter
                 My.Settings.Def_Shutter_2_Counter_MaxValue = m_shutter_2_Counter_MaxValue
             End If
-            If CType(Shutter_2_State, CardIo.TShutterState) = CardIo.TShutterState.ShutterIsClose Then
+            If Shutter_2_State = CardIo.TShutterState.ShutterIsClose Then
                 m_shutter_2_counter = 0
                 Card.ResetRotaryCounter2(CType(CardHandler, Integer), MyError.ErrorNum)
             End If
-            If CType(Shutter_2_State, CardIo.TShutterState) = CardIo.TShutterState.ShutterIsOpen Then
+            If Shutter_2_State = CardIo.TShutterState.ShutterIsOpen Then
                 m_shutter_2_counter = m_shutter_2_Counter_MaxValue
             End If
             Return m_shutter_2_counter
