@@ -341,9 +341,6 @@ Public Class Class_DomeMapPoints
         ' stored as st_StandardProcMaping points.
         My.Settings.Def_MapPoint_UseMapPoint = False 'must forced to show that the point is calibration point
 
-        Dim hourangle As Double
-        hourangle = myDome.GetSiteLatitude
-
         Dim _az As Double
         For _az = 0.0 To 360.0 Step GridAz
 

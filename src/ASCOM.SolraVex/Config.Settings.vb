@@ -228,9 +228,7 @@ Partial Public Class Config
 
                         If IsCheckBox_ch Then
                             Dim MyControl As CheckBox = CType(ch, CheckBox)
-                            Dim MyChecked As Boolean
-                            MyChecked = MyControl.Checked
-                            My.Settings.Item(Key) = CType(MyChecked, Boolean)
+                            My.Settings.Item(Key) = MyControl.Checked
                         End If
 
                     Next

@@ -402,9 +402,7 @@ Err_Handler:
         If myDome.card Is Nothing Then Exit Sub
         If myDome.Points.MapPointIndex = -1 Then Exit Sub
 
-        Dim DAz As Double = myDome.Points.MapPoints.Item(myDome.Points.MapPointIndex).D_az
-
-        myDome.DomeGoToAz = DAz
+        myDome.DomeGoToAz = myDome.Points.MapPoints.Item(myDome.Points.MapPointIndex).D_az
         ' The previous target is set one degree off the new one, so the two never compare equal at
         ' this point.
         myDome.DomeGoToAzOld = myDome.DomeGoToAz + 1
@@ -435,8 +433,6 @@ Err_Handler:
         End If
     End Sub
     Private Sub Button_Load_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_Load.Click
-        Dim s As String = My.Settings.Def_MapPoint_FileName
-
         myDome.Map_Point_LoadPoints()
         Call DisplayMapPointCoordinate(myDome.Points.MapPointIndex)
 

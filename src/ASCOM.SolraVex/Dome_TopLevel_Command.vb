@@ -364,10 +364,8 @@ Module Dome_TopLevel_Command
     Public Function MiveViaUSB_cardExists_Top(ByVal card As Object) As Boolean
         ' VERIFIE QUE L'OBJECT CARD EXISTE
         If card Is Nothing Then Return False
-        Dim tmp As Boolean = False
         Try
-            tmp = card.CardExists
-            Return tmp
+            Return card.CardExists
         Catch e As Exception
             Return False
         End Try

@@ -205,8 +205,7 @@ Public Class MiveViaCard_Simulator
 
     ' output relay state
     Private Function OutRoleToOutput(i As TOutRole) As TOutRole
-        Dim b As TOutRole = OutRole(i)
-        Return b
+        Return OutRole(i)
     End Function
 
     ' input form

@@ -255,9 +255,7 @@ RetrivedCardError:
     End Property
 
     Private Function OutRoleToOutput(ByVal i As TOutRole) As TOutRole
-        Dim a As TOutRole
-        a = OutRole(i)
-        Return a
+        Return OutRole(i)
     End Function
 
     ''' <summary>

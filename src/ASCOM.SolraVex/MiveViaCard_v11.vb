@@ -336,8 +336,7 @@ L2:
         ' For instance, if you have setup the shutter open part
         ' at output number 2, this will transform TShutterOpen
         ' to CardIo.TOutRole number 2, which is needed for card interface
-        Dim OutTmp As CardIo.TOutRole = OutRole(i)
-        Return OutTmp
+        Return OutRole(i)
     End Function
     ''' <summary>
     ''' Each InpN and OutN reads one bit of the CardState snapshot taken by CardState_Current, not
@@ -1267,10 +1266,8 @@ L2:
     ''' Counts at or above a full turn are returned as they are.
     ''' </summary>
     Public Function CardReadCounter(ByVal CounterNr As Integer, ByVal direction As CardIo.TDomeState) As Integer
-        Dim CardReadCounterTemp As Integer
         CardReadCounter = Card.ReadCounter(CardHandler, MyError.ErrorNum)
-        CardReadCounterTemp = CardReadCounter
-        m_CounterAz = CardReadCounterTemp
+        m_CounterAz = CardReadCounter
         If CardReadCounter < 0 Then
             CardReadCounter = My.Settings.Def_DomeAzCounterFor360 + CardReadCounter
         End If

@@ -1334,9 +1334,7 @@ End_Function:
     ''' </summary>
     Public Function CardReadCounter(ByVal CounterNr As Integer, ByVal direction As CardIo.TDomeState) As Integer
         'CardReadCounter(1, 22) =Ritorna il conteggio tra lo 0 e i 360 gradi, 64000 imp/360 gradi
-        Dim temp As Integer = Card.ReadCounter(CardHandler, MyError.ErrorNum) 'in futuro servira il contatoer 2
-
-        CardReadCounter = temp
+        CardReadCounter = Card.ReadCounter(CardHandler, MyError.ErrorNum) 'in futuro servira il contatoer 2
 
         m_CounterAz = CardReadCounter
         If CardReadCounter < 0 Then CardReadCounter = My.Settings.Def_DomeAzCounterFor360 + CardReadCounter

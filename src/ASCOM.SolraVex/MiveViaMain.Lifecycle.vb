@@ -98,12 +98,8 @@ Partial Public Class MiveViaMain
         'Create Log Files
         Log.CreateLog(My.Settings.Def_Log_FileName)
         Log.CreateLog(My.Settings.Def_Log_FileName_ASCOM)
-        Dim DebugFileName As Object
-        DebugFileName = Log.GetCurrentStatusLogFileName
-        Log.CreateLog(DebugFileName)
-        Dim ErrorLogFileName As String
-        ErrorLogFileName = MyError.GetErrorLogFileName
-        Log.CreateLog(ErrorLogFileName)
+        Log.CreateLog(Log.GetCurrentStatusLogFileName)
+        Log.CreateLog(MyError.GetErrorLogFileName)
 
         'Add To Log File
         Log.AddToLog(Log.TLogEntryType.ProgramStart, myDome.DomeAzCounter, "")

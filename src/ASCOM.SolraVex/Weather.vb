@@ -157,8 +157,7 @@ Public Class Weather
         fstream.Dispose()
         Dim sbytes As String = System.Text.Encoding.ASCII.GetString(bytes)
 
-        Dim Buf = sbytes
-        Result = Buf
+        Result = sbytes
         Return Result
     End Function
 
@@ -181,8 +180,7 @@ Public Class Weather
         Dim sbytes As String = System.Text.Encoding.ASCII.GetString(bytes)
 
         Dim pdate As Integer = sbytes.IndexOf(Actday, 1)
-        Dim Buf = (sbytes.Substring(pdate, hDeltaTime).Trim())
-        Result = Buf
+        Result = sbytes.Substring(pdate, hDeltaTime).Trim()
         Return Result
     End Function
     ''' <summary>
