@@ -148,8 +148,8 @@ Public Class CardIo
     End Property
 
     Function GetCardTypeFromSettings() As TCardTypes
-        ' An unknown settings name falls back to 0, which is the Simulator member.
-        Dim wCardType As TCardTypes = 0
+        ' An unknown settings name falls back to the Simulator.
+        Dim wCardType As TCardTypes = TCardTypes.stMiveViaUSBCard_Simulator
         Select Case My.Settings.Def_Card_Name
             Case "MiveViaUSB v1.0"
                 wCardType = TCardTypes.stMiveViaUSBCard_v10
@@ -433,7 +433,7 @@ Public Class CardIo
             If Card IsNot Nothing Then
                 Dim wShutterState As TShutterState
                 wShutterState = Card.Shutter_1_State
-                If wShutterState = 0 Then
+                If wShutterState = TShutterState.ShutterStop Then
                     If Card.shutter_1_Counter = 0 Then wShutterState = TShutterState.ShutterIsClose
                     If Card.shutter_1_Counter = Card.Shutter_1_Counter_MaxValue Then wShutterState = TShutterState.ShutterIsOpen
                 End If

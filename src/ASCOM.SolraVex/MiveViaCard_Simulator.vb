@@ -791,19 +791,19 @@ Public Class MiveViaCard_Simulator
             ' l'ordine utilizzato in questa parte è il modo meno pericoloso
             ' in quanto in caso di più sensori contemporaneamente attivi 
             'Ha la Priotità Assoluta il sensore di stato stop
-            If Shutter_1_Stop() <> 0 Then state = TShutterState.ShutterStop
+            If Shutter_1_Stop() <> CheckState.Unchecked Then state = TShutterState.ShutterStop
             ' The checks are ordered so later matches override earlier ones. An end sensor beats
             ' the stopped relays, and a driven relay (Closing, then Opening) beats both. If no
             ' check matches, the state stays ShutterUnknown.
-            If Inp(TInpRole.Shutter_1_Open) <> 0 Then state = TShutterState.ShutterIsOpen
-            If Inp(TInpRole.Shutter_1_Close) <> 0 Then state = TShutterState.ShutterIsClose
+            If Inp(TInpRole.Shutter_1_Open) <> CheckState.Unchecked Then state = TShutterState.ShutterIsOpen
+            If Inp(TInpRole.Shutter_1_Close) <> CheckState.Unchecked Then state = TShutterState.ShutterIsClose
 
             ' i sensori qui simulati non ci sono quindi assumo che 
             ' se in fase di Closing oppure Opening voglio deviare
             ' la lettura sull'essere effettivamente aperto oppure chiuso 
 
-            If Shutter_1_Close() <> 0 Then state = TShutterState.ShutterIsClosing
-            If Shutter_1_Open() <> 0 Then state = TShutterState.ShutterIsOpening
+            If Shutter_1_Close() <> CheckState.Unchecked Then state = TShutterState.ShutterIsClosing
+            If Shutter_1_Open() <> CheckState.Unchecked Then state = TShutterState.ShutterIsOpening
 
             ' Reading this property advances the simulation. Each read while a shutter 1 relay is
             ' driven adds one to the move counter and clears both end sensors. After more than
@@ -984,16 +984,16 @@ Public Class MiveViaCard_Simulator
             ' l'ordine utilizzato in questa parte è il modo meno pericoloso
             ' in quanto in caso di più sensori contemporaneamente attivi 
             'Ha la Priotità Assoluta il sensore di stato stop
-            If Shutter_2_Stop() <> 0 Then state = TShutterState.ShutterStop
-            If Inp(TInpRole.Shutter_2_Open) <> 0 Then state = TShutterState.ShutterIsOpen
-            If Inp(TInpRole.Shutter_2_Close) <> 0 Then state = TShutterState.ShutterIsClose
+            If Shutter_2_Stop() <> CheckState.Unchecked Then state = TShutterState.ShutterStop
+            If Inp(TInpRole.Shutter_2_Open) <> CheckState.Unchecked Then state = TShutterState.ShutterIsOpen
+            If Inp(TInpRole.Shutter_2_Close) <> CheckState.Unchecked Then state = TShutterState.ShutterIsClose
 
             ' i sensori qui simulati non ci sono quindi assumo che 
             ' se in fase di Closing oppure Opening voglio deviare
             ' la lettura sull'essere effettivamente aperto oppure chiuso 
 
-            If Shutter_2_Close() <> 0 Then state = TShutterState.ShutterIsClosing
-            If Shutter_2_Open() <> 0 Then state = TShutterState.ShutterIsOpening
+            If Shutter_2_Close() <> CheckState.Unchecked Then state = TShutterState.ShutterIsClosing
+            If Shutter_2_Open() <> CheckState.Unchecked Then state = TShutterState.ShutterIsOpening
 
             ' Same simulation as shutter 1, but the end sensor is set after more than 1000 reads,
             ' so shutter 2 travels in 1001 reads.

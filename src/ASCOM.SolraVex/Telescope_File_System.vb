@@ -35,8 +35,7 @@ Public Class Telescope_File_System
             m_Az = 0.0
             m_Dec = 0.0
             m_Ra = 0.0
-            ' -1 is the ASCOM unknown pier side.
-            m_SideOfPier = -1
+            m_SideOfPier = PierSide.pierUnknown
             m_Slewing = False
             m_ScopeIsConnected = False
         End Try
