@@ -878,14 +878,14 @@ Public Class CardIo
         Dim delta As Long = Delta_Az_Counter(Az, GoToAz, direction)
         ' Integer, not Long, so a sum beyond the Int32 range throws. Directions other than CW or
         ' CCW leave it at 0, which always passes.
-        Dim DomeAzCounter As Integer = 0
+        Dim RotateCounter As Integer = 0
         Select Case direction
             Case TDomeState.DomeRotateCCW
-                DomeAzCounter = myDome.DomeRotateCounter + delta
+                RotateCounter = myDome.DomeRotateCounter + delta
             Case TDomeState.DomeRotateCW
-                DomeAzCounter = myDome.DomeRotateCounter - delta
+                RotateCounter = myDome.DomeRotateCounter - delta
         End Select
-        Drotate_InRange = (myDome.InRange(-Max_Derotate_Counter, Max_Derotate_Counter, DomeAzCounter) Or (Max_Derotate_Angle = 0))
+        Drotate_InRange = (myDome.InRange(-Max_Derotate_Counter, Max_Derotate_Counter, RotateCounter) Or (Max_Derotate_Angle = 0))
         Return Drotate_InRange
     End Function
 

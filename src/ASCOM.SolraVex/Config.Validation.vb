@@ -49,7 +49,7 @@ Partial Public Class Config
             width = vr_ror_from - vr_ror_to
             ErrMsg = "From=" & vr_ror_from & " To=" & vr_ror_to & " Out Of Limits Width=" & width
             ' Only a From in 270..360 with a To in 0..90 is swapped, e.g. 300/60 becomes 60/300.
-            ' The block at 114 then recomputes width as 120.
+            ' The block below then recomputes width as 120.
             If myDome.InRange(270, 360, vr_ror_from) And myDome.InRange(0, 90, vr_ror_to) Then 'a little bad values
                 swap = vr_ror_from : vr_ror_from = vr_ror_to : vr_ror_to = swap 'swap From-To limits
                 zn_DefUpdated = True

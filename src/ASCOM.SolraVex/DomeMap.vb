@@ -586,7 +586,7 @@ Err_Handler:
         myDome.Points.MapPointsChanged = True
     End Sub
 
-    Private Sub zgc_Load(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zgc.MouseDoubleClick
+    Private Sub zgc_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zgc.MouseDoubleClick
         If Not myDome.m_scope Is Nothing Then
             If myDome.m_scope.ScopeConnected Then
                 Dim p As New PointF(CSng(e.X), CSng(e.Y))

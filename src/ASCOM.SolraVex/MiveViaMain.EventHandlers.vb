@@ -636,7 +636,7 @@ Partial Public Class MiveViaMain
 
 #Region "Draw Scope And Dome"
 
-    Private Sub MiveViaMain_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox_Radar.Paint
+    Private Sub PictureBox_Radar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox_Radar.Paint
         Dim tempDomeWidth As Int32 = 0   'width is all 360 degree
         Dim tempDomeHeigtht As Int32 = 0
 
