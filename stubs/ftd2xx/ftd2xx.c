@@ -94,11 +94,11 @@ static void packet(Card *c, const uint8_t *p)
     uint8_t cmd = p[2], a = p[3];
     int16_t v = (int16_t)(a | p[4] << 8);
     uint64_t r = 0, bit = 1ull << (a & 63);
-    int n = 0, ack = 0, i;
+    int n = 0, ack = 0, i, dr = drive(c);
     float f = 0;
 
-    if (c->rot || drive(c)) {
-        int n = (int)((now() - c->t) * 10), d = !c->rot ? drive(c) * n : c->rot > n ? n : c->rot < -n ? -n : c->rot;
+    if (c->rot || dr) {
+        int n = (int)((now() - c->t) * 10), d = !c->rot ? dr * n : c->rot > n ? n : c->rot < -n ? -n : c->rot;
         c->t += abs(d) / 10.0;
         c->cnt += d;
         c->ext += d;
