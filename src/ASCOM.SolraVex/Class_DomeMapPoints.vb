@@ -45,6 +45,12 @@ Public Class Class_DomeMapPoints
 
         Dim mp As DomeMapPoint_Org.Point = MapPoints.Item(index)
 
+        If mp.PierFlip Then
+            m_NumberOfPoints_Oposite -= 1
+        Else
+            m_NumberOfPoints_Normal -= 1
+        End If
+
         MapPoints.Remove(mp)
         MapPointsChanged = True
 
@@ -55,7 +61,7 @@ Public Class Class_DomeMapPoints
     End Sub
 
     ''' <summary>
-    ''' Both counts stay -1 until Load resets them to 0.
+    ''' Both counts stay -1 until Load or a generator resets them to 0.
     ''' </summary>
     Dim m_NumberOfPoints_Normal As Long = -1
     Dim m_NumberOfPoints_Oposite As Long = -1
@@ -171,6 +177,7 @@ Public Class Class_DomeMapPoints
         m_NumberOfPoints_Oposite = 0
 
         sr = My.Computer.FileSystem.OpenTextFileReader(MapPointsFileName)
+        Try
         Dim s As String, p As DomeMapPoint_Org.Point
         While Not sr.EndOfStream
             s = sr.ReadLine
@@ -204,7 +211,9 @@ Public Class Class_DomeMapPoints
             p = Nothing
 
         End While
-        sr.Dispose()
+        Finally
+            sr.Dispose()
+        End Try
 
         ' Order matters: the DLL is released, the mesh is sized from the normal and flipped
         ' counts, and only then are the points added.
@@ -272,6 +281,8 @@ Public Class Class_DomeMapPoints
         GenerateDomeMapPoints_Random = 0
         Dim PierFlip As Boolean = False
         MapPoints.Clear()
+        m_NumberOfPoints_Normal = 0
+        m_NumberOfPoints_Oposite = 0
         Dim dome_az As Double
         Dim dome_alt As Double
 
@@ -301,6 +312,8 @@ Public Class Class_DomeMapPoints
 
         GenerateDomeMapPoints_Flat = 0
         MapPoints.Clear()
+        m_NumberOfPoints_Normal = 0
+        m_NumberOfPoints_Oposite = 0
 
         Dim _az As Integer
         ' Both bounds are inclusive and the steps must be above zero, otherwise the loops never
@@ -331,6 +344,8 @@ Public Class Class_DomeMapPoints
 
         GenerateDomeMapPoints_Dome = 0
         MapPoints.Clear()
+        m_NumberOfPoints_Normal = 0
+        m_NumberOfPoints_Oposite = 0
 
         Dim curr_tele_az As Double
         Dim curr_tele_alt As Double
