@@ -551,7 +551,7 @@ Public Class Class_NoCard
         Set(ByVal value As CheckState)
             ' The setter drives only the direction line (Out2). Out1 must also be Checked for any
             ' rotation to be reported.
-            setStateOutDigitalChannel(TOutRole.RotateCwCcw, value)
+            setStateOutDigitalChannel(TOutRole.RotateCwCcw, If(value = CheckState.Checked, CheckState.Unchecked, If(value = CheckState.Unchecked, CheckState.Checked, value)))
         End Set
     End Property
     Public Property DomeStop() As CheckState
@@ -647,9 +647,9 @@ Public Class Class_NoCard
             If Out3 = CheckState.Checked And Out4 = CheckState.Unchecked Then ShutterClose = CheckState.Checked
         End Get
         Set(value As CheckState)
-            ' The setter drives only the open/close line (Out4). Checked here is read as open by
-            ' the getters.
-            setStateOutDigitalChannel(TOutRole.ShutterOpenClose, value)
+            ' The setter drives only the open/close line (Out4). Checked here clears the line,
+            ' which the getters read as close.
+            setStateOutDigitalChannel(TOutRole.ShutterOpenClose, If(value = CheckState.Checked, CheckState.Unchecked, If(value = CheckState.Unchecked, CheckState.Checked, value)))
         End Set
     End Property 'ShutterClose
     Public Property ShutterStop() As CheckState
