@@ -448,7 +448,7 @@ L0:             Return (0)
     ReadOnly Property Declination() As Double
         Get
             aa_hadec(degrad(myDome.SiteLatitude), degrad(myDome.ScopeAlt), degrad(myDome.ScopeAz), m_Ha, m_Dec)
-            Return radhr(m_Dec)
+            Return raddeg(m_Dec)
         End Get
     End Property
     '
