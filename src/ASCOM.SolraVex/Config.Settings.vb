@@ -213,7 +213,7 @@ Partial Public Class Config
                                     Myvalue = CLng(My_CDbl(MyControl.Text))
                                 Case "System.Double"
                                     Myvalue = My_CDbl(MyControl.Text)
-                                Case "System.Date"
+                                Case "System.DateTime"
                                     Myvalue = CDate(MyControl.Text)
                                 Case "System.Boolean"
                                     ' CBool of a number gives False only for zero.
@@ -451,7 +451,7 @@ Partial Public Class Config
                     MyDefaultValue = CLng(a.DefaultValue.ToString)
                 Case "System.Double"
                     MyDefaultValue = CDbl(a.DefaultValue)
-                Case "System.Date"
+                Case "System.DateTime"
                     MyDefaultValue = CDate(a.DefaultValue.ToString)
                 Case "System.Boolean"
                     MyDefaultValue = CBool(a.DefaultValue.ToString)
