@@ -136,7 +136,7 @@ Public Class Dome
     Public ReadOnly Property CanSetAltitude() As Boolean Implements ASCOM.Interface.IDome.CanSetAltitude
         Get
             Log.AddToASCOMLog("GET", "CanSetAltitude", False.ToString)
-            Return True
+            Return False
         End Get
     End Property
 
@@ -625,7 +625,8 @@ VBSTelescopeConnectError:
         m_SupportedAction.Add("LightOff")
         m_SupportedAction.Add("FanOn")
         m_SupportedAction.Add("FanOff")
-        m_SupportedAction.Add("Switch_All")
+        m_SupportedAction.Add("Switch_All_On")
+        m_SupportedAction.Add("Switch_All_Off")
         m_SupportedAction.Add("Dome_Derotate")
         m_SupportedAction.Add("Dome_Error")
         m_SupportedAction.Add("Dome_Wait_1000ms")
