@@ -93,7 +93,10 @@ Public Class DomeScriptProcesor
                     myDome.RelayOnOff_ForScriptOperation(sl.CommandParam1, sl.CommandParam2)
                 Case Is = "WAIT"
                     ' The parameter is in seconds, so "WAIT 5" pauses 5000 ms.
-                    myDome.Pause(sl.CommandParam1 * 1000)
+                    Dim WaitSeconds As Double
+                    If Double.TryParse(sl.CommandParam1, WaitSeconds) Then
+                        myDome.Pause(WaitSeconds * 1000)
+                    End If
             End Select
             ' Every line waits for the dome to stop, so the commands run one after another.
             WaitForDomeStop_Top()
