@@ -303,9 +303,9 @@ Public Class Log
 
     ''' <summary>
     ''' Returns Object. An empty name takes the default. A name is returned unchanged only if
-    ''' that file exists and has a folder part. Otherwise its file name is moved to the parent
+    ''' it has a folder part and that folder exists. Otherwise its file name is moved to the parent
     ''' of the current directory, or to "c:" when that parent comes back empty. For example,
-    ''' current directory C:\Obs\Bin and a missing D:\Logs\Dome.log give C:\Obs\Dome.log.
+    ''' current directory C:\Obs\Bin and D:\Logs\Dome.log with no D:\Logs give C:\Obs\Dome.log.
     ''' </summary>
     Public Shared Function GetLogFileName(ByVal LogFileName As String, ByVal DefaultFileName As String)
         Dim tmpstr As String
@@ -318,7 +318,7 @@ Public Class Log
             End If
             ' Name is select, Verify if directory of log is present
             tmpstr = My.Computer.FileSystem.GetParentPath(LogFileName)
-            If My.Computer.FileSystem.FileExists(LogFileName) And tmpstr <> "" Then
+            If tmpstr <> "" AndAlso My.Computer.FileSystem.DirectoryExists(tmpstr) Then
                 GetLogFileName = LogFileName    'Name return ok
                 Exit Function
             End If

@@ -39,6 +39,8 @@ Public Class LogTests
                    LogSomething()
                    Assert.Contains("; FanOn; ", File.ReadAllLines(ProgramLog).Skip(before).First)
                    Assert.Contains("; GET; Azimuth; ", File.ReadAllLines(AscomLog).Skip(beforeAscom).Last)
+                   ' A log not written yet stays where it is set while its folder exists.
+                   Assert.Equal(Path.Combine(Dir, "New.log"), Log.GetLogFileName(Path.Combine(Dir, "New.log"), "Dome.log"))
 
                    Settings.Def_Log_Max_File_Size = 1
                    File.AppendAllText(ProgramLog, New String("p"c, 1100) & vbCrLf)
