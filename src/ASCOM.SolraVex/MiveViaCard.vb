@@ -586,6 +586,12 @@ Public Class MiveViaCard
                 '                   Digital Byte2 = Out bits 8-15  
                 '
                 CardState = CInt(Card.ReadAllDigital(CardHandler, ErrorNum))
+                ' A failed read is treated like no card: -1 is returned and the caches keep their
+                ' last values.
+                If ErrorNum <> 0 Then
+                    CardState = -1
+                    Return CardState
+                End If
                 ' The Out and Inp caches are refreshed only when the new reading differs from
                 ' CardState_Old, and that value changes only through its setter. A caller that
                 ' stores each reading there skips refreshes for unchanged states. A caller that
