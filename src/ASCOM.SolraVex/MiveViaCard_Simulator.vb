@@ -750,10 +750,10 @@ Public Class MiveViaCard_Simulator
         DomeCommand = direction
         ' rotate
         Select Case direction
-            ' Only the relay for the chosen direction is set here; the other relay is not cleared.
+            ' The opposite relay is released before the relay for the chosen direction is set.
             ' The direction getters report Checked only when the opposite relay is off.
-            Case TDomeState.DomeRotateCCW : DomeRotateCCW = CheckState.Checked
-            Case TDomeState.DomeRotateCW : DomeRotateCW = CheckState.Checked
+            Case TDomeState.DomeRotateCCW : DomeRotateCW = CheckState.Unchecked : DomeRotateCCW = CheckState.Checked
+            Case TDomeState.DomeRotateCW : DomeRotateCCW = CheckState.Unchecked : DomeRotateCW = CheckState.Checked
         End Select
     End Sub
 
@@ -1554,7 +1554,7 @@ Public Class MiveViaCard_Simulator
     Public Property Shutter_AutoClose_Events As Integer
         Get
             ' Each bit only switches its setting on; a clear bit leaves the setting unchanged. The
-            ' getter has no Return, so it yields 0.
+            ' getter returns the stored mask.
             Dim Number As Int64
             Number = m_AutoClose_Events
 
@@ -1587,6 +1587,7 @@ Public Class MiveViaCard_Simulator
                 My.Settings.Def_Use_Low_Dome_Battery_Treshold = True
             End If
 
+            Return CInt(m_AutoClose_Events)
         End Get
         Set(value As Integer)
             ' The value passed in is ignored, and the mask is built from the settings. Bits: 1
