@@ -420,15 +420,15 @@ RetrivedCardError:
     End Property
 
     ''' <summary>
-    ''' Builds the name from the first 8 entries of the first listed device, whichever device index
-    ''' was opened.
+    ''' Builds the name from the first 8 entries of the listed device selected by
+    ''' Def_Card_USBdress, the same device index that CardOpen opens.
     ''' </summary>
     Public ReadOnly Property FTDIDeviceName() As String
         Get
             If CardCounts > 0 Then
                 Dim a As String = ""
                 For i As Integer = 0 To 7
-                    a += Chr(CardList(0)(i))
+                    a += Chr(CardList(My.Settings.Def_Card_USBdress)(i))
                 Next
                 Return a
             End If
@@ -765,7 +765,7 @@ RetrivedCardError:
             ' The value is ignored. The relay to clear is chosen from the current relay
             ' combination, and a CheckState used in If counts as True for any nonzero value.
             If DomeRotateCW Then CardClearDigitalChannel(TOutRole.RotateCCW)
-            If DomeRotateCCW Then CardClearDigitalChannel(TOutRole.RotateCW)
+            If DomeRotateCCW Then CardClearDigitalChannel(TOutRole.RotateCCW) : CardClearDigitalChannel(TOutRole.RotateCW)
         End Set
     End Property
     ''' <summary>
@@ -978,11 +978,11 @@ RetrivedCardError:
     Public ReadOnly Property Shutter_2_State() As TShutterState
         Get
             Shutter_2_State = TShutterState.ShutterUnknown
-            If Shutter_2_Stop Then Shutter_2_State = TShutterState.ShutterStop
+            If Shutter_2_Stop = CheckState.Checked Then Shutter_2_State = TShutterState.ShutterStop
             If Inp(TInpRole.Shutter_2_Open) Then Shutter_2_State = TShutterState.ShutterIsOpen
             If Inp(TInpRole.Shutter_2_Close) Then Shutter_2_State = TShutterState.ShutterIsClose
-            If Shutter_2_Close Then Shutter_2_State = TShutterState.ShutterIsClosing
-            If Shutter_2_Open Then Shutter_2_State = TShutterState.ShutterIsOpening
+            If Shutter_2_Close = CheckState.Checked Then Shutter_2_State = TShutterState.ShutterIsClosing
+            If Shutter_2_Open = CheckState.Checked Then Shutter_2_State = TShutterState.ShutterIsOpening
 
             If Shutter_2_Open = CheckState.Checked Or Shutter_2_Close = CheckState.Checked Then
                 'find halted shutter movement
@@ -1477,6 +1477,7 @@ RetrivedCardError:
             If getBit(hold_var, 6) = CheckState.Checked Then
                 My.Settings.Def_Use_Low_Dome_Battery_Treshold = True
             End If
+            Return CInt(m_AutoClose_Events)
         End Get
         Set(ByVal value As Integer)
             'bit 0 Rain Sensor
