@@ -275,8 +275,8 @@ L2:
     End Property
 
     ''' <summary>
-    ''' Unlike GetInput, the role selects the raw output directly, without going through OutRole. A
-    ''' value not listed returns Unchecked.
+    ''' Like GetInput, the role is read from the output that OutRole gives it, the one that
+    ''' CardSetDigitalChannel writes. A value not listed returns Unchecked.
     ''' </summary>
     Private ReadOnly Property GetOutput(ByVal i As TOutRole) As CheckState
         ' This function will simply shortcut the function of Output
@@ -284,7 +284,7 @@ L2:
         '   If you have defined Rotate CW as Output two this,
         '   you can call it with GetOutput(RotateCW)
         Get
-            Select Case i
+            Select Case OutRole(i)
                 Case CardIo.TOutRole.RotateCCW
                     Return Out1
                 Case CardIo.TOutRole.RotateCW
@@ -628,6 +628,7 @@ L2:
     ''' </summary>
     Public Sub CardClose()
         If CardHandler > 0 Then Card.CloseDevice(CardHandler, MyError.ErrorNum)
+        CardHandler = 0
     End Sub
 #End Region
 
@@ -866,7 +867,10 @@ L2:
         End Get
         Set(ByVal value As CheckState)
             If DomeRotateCW <> CheckState.Unchecked Then CardClearDigitalChannel(TOutRole.RotateCCW)
-            If DomeRotateCCW <> CheckState.Unchecked Then CardClearDigitalChannel(TOutRole.RotateCW)
+            If DomeRotateCCW <> CheckState.Unchecked Then
+                CardClearDigitalChannel(TOutRole.RotateCW)
+                CardClearDigitalChannel(TOutRole.RotateCCW)
+            End If
         End Set
     End Property
 
@@ -1422,7 +1426,7 @@ L2:
             If getBit(m_AutoCloseEvents, 6) = CheckState.Checked Then
                 My.Settings.Def_Use_Low_Dome_Battery_Treshold = True
             End If
-
+            Return CInt(m_AutoClose_Events)
         End Get
         Set(ByVal value As Integer)
             ' The assigned value is not used; the mask is rebuilt from the settings on every
@@ -1607,10 +1611,11 @@ L2:
                 Else
                     m_Pover_Status_Counter = 0
                 End If
+            ElseIf m_Power_Status <> PowerStatus.PowerFail Then
+                m_Pover_Status_Counter = 0
             End If
-            ' The count only changes while it is below the maximum. Once it reaches the maximum it
-            ' stays there even after power returns, so any later failure is reported as PowerFail
-            ' on its first poll.
+            ' The count rises only while it is below the maximum and returns to 0 whenever power is
+            ' not failing, so each new failure is counted again from the start.
             If m_Pover_Status_Counter >= m_Power_Status_Counter_Max And
                 m_Power_Status = PowerStatus.PowerFail Then
                 m_Power_Status = PowerStatus.PowerFail
