@@ -57,6 +57,7 @@ Public Class MiveViaCard_v20
     Private m_PowerFailure = CheckState.Unchecked
     Private m_Power_Status As CardIo.PowerStatus = CardIo.PowerStatus.PowerOk
     Private m_Pover_Status_Counter As Integer = 0
+    Private m_Shutter_Power_OnlyAtHome As Integer = 0
     Private m_Power_Status_Counter_Max As Integer = My.Settings.Def_GoToPowerFail_Counter_Max
     Private m_shutter_1_counter As Long = My.Settings.Def_Shutter_1_Counter
     Private m_shutter_2_counter As Long = My.Settings.Def_Shutter_2_Counter
@@ -448,8 +449,8 @@ l2:
     End Property
 
     ''' <summary>
-    ''' Built from the first 8 elements of the first device entry, whichever index CardOpen
-    ''' opened, so that entry needs at least 8 elements.
+    ''' Built from the first 8 elements of the device entry at Def_Card_USBdress, the one
+    ''' CardOpen opened, so that entry needs at least 8 elements.
     ''' </summary>
     Public ReadOnly Property FTDIDeviceName() As String
         Get
@@ -457,7 +458,7 @@ l2:
                 Dim X As String = ""
                 Dim i As Integer
                 For i = 0 To 7
-                    X &= Chr(CardList(0)(i))
+                    X &= Chr(CardList(My.Settings.Def_Card_USBdress)(i))
                 Next
                 Return X
             Else
@@ -1376,14 +1377,13 @@ l2:
 
     Public Property Shutter_Power_OnlyAtHomePosition()
         Get
-            Dim a As Integer = 0
-            Card.PowerOnlyAtHome(CType(CardHandler, Integer), CByte(a), MyError.ErrorNum)
-            Shutter_Power_OnlyAtHomePosition = a
+            Shutter_Power_OnlyAtHomePosition = m_Shutter_Power_OnlyAtHome
         End Get
         Set(ByVal value)
             ' Any value that converts to True sends 1; anything else sends 0.
             Dim p As Integer = CInt(IIf(CBool(value), 1, 0))
             Card.PowerOnlyAtHome(CType(CardHandler, Integer), CByte(p), MyError.ErrorNum)
+            m_Shutter_Power_OnlyAtHome = p
         End Set
     End Property
 
