@@ -136,6 +136,7 @@ L1:     myDome.InstallDllAndRegister()
         myDome.Config_Read_Write_to_Registry(myDome.TReadWriteSelector.selSave)
         OpenConfigWindow()
 L2:
+        On Error GoTo 0
         ' Def_Temp_Offset_Humidity is kept as a string and is later passed to CDbl, so an empty
         ' value is replaced with 0 first.
         If My.Settings.Def_Temp_Offset_Humidity = "" Then
@@ -254,7 +255,7 @@ L2:
 
         myDome.DomeInit()
 
-        If MiveViaUSB_cardExists_Top(myDome.card) = False Then
+        If MiveViaUSB_cardExists_Top(myDome.card) = True Then
             myDome.GetDomeMoveDirection(myDome.Direction)
         End If
 
@@ -263,7 +264,7 @@ L2:
         myDome.Use_RotateAngleLimit = Not (My.Settings.Def_DomeAzCounter_Max = 0) And Not (My.Settings.Def_DomeAzCounter_Min = 0) _
                             Or (My.Settings.Def_Max_Derotate_Angle <> 0)
 
-        If My.Settings.Def_SideOfPier_Use Then
+        If My.Settings.Def_SideOfPier_Use Or My.Settings.Def_SideOfPier_Calculate Then
             Scope_Pier_Side.Enabled = False
         Else
             Scope_Pier_Side.Enabled = True
