@@ -106,7 +106,7 @@ Partial Public Class MiveViaMain
         ' Difference between the two thermometers chosen by name in the settings. Each term is
         ' first rounded to a whole degree with CInt, so 21.7 and 3.4 give 22 - 3 = 19. A name
         ' that matches no case counts as 0.
-        Me.List_DeltaT.Add(dblTime, GetTemperatureFromThrmometerByName(My.Settings.Def_Thermometers_Name_1) - GetTemperatureFromThrmometerByName(My.Settings.Def_Thermometers_Name_2))
+        Me.List_DeltaT.Item(Me.List_DeltaT.Count - 1).Y = GetTemperatureFromThrmometerByName(My.Settings.Def_Thermometers_Name_1) - GetTemperatureFromThrmometerByName(My.Settings.Def_Thermometers_Name_2)
 
         ListCut(Me.List_DeltaT)
 
@@ -200,8 +200,8 @@ Partial Public Class MiveViaMain
 
     Private Sub InternalSensors_Display()
 
-        ' Any line that throws is skipped and the rest still run. For example, when m_Weather
-        ' is Nothing the dew point and the rain picture are left as they were.
+        ' Any line that throws is skipped and the rest still run. When m_Weather is Nothing
+        ' the dew point is left as it was.
         On Error Resume Next
 
         Dim dblDewP As Double
@@ -243,12 +243,13 @@ Partial Public Class MiveViaMain
 
         ' Dew point comes from the outside temperature and the humidity, not the in-dome
         ' temperature.
-        dblDewP = myDome.m_Weather.Dew_Point(GetLastPoint_Y(Me.List_TemperatureOutSideDome), GetLastPoint_Y(Me.List_Humidity))
-        Me.Label_DewPoint.Text = Format(dblDewP, "00.00") & " °C"
+        If myDome.m_Weather IsNot Nothing Then
+            dblDewP = myDome.m_Weather.Dew_Point(GetLastPoint_Y(Me.List_TemperatureOutSideDome), GetLastPoint_Y(Me.List_Humidity))
+            Me.Label_DewPoint.Text = Format(dblDewP, "00.00") & " °C"
+        End If
 
-        ' Or evaluates both sides, so m_Weather is read even when the card rain input is
-        ' already checked.
-        If myDome.card.Input_RainSensor = CheckState.Checked Or myDome.m_Weather.RainSensorStatus = Weather.TRainSensorStatus.stRaining Then
+        ' m_Weather is read only when it exists and the card rain input is not checked.
+        If myDome.card.Input_RainSensor = CheckState.Checked OrElse (myDome.m_Weather IsNot Nothing AndAlso myDome.m_Weather.RainSensorStatus = Weather.TRainSensorStatus.stRaining) Then
             Me.PictureBox_Rain.Visible = True
         Else
             Me.PictureBox_Rain.Visible = False
@@ -373,9 +374,10 @@ Partial Public Class MiveViaMain
 
         For Each obj As Object In Me.CheckedListBox_Sel_Graph.CheckedItems
             Dim temp As String = obj.ToString
+            Dim n As Integer = (ColorNum - 1) Mod 11 + 1
 
-            ' The symbol is the SymbolType whose enum value equals ColorNum.
-            Me.Zgc.GraphPane.AddCurve(temp, InternalSensors_SelList(temp), NumToColor(ColorNum), CType(ColorNum, SymbolType))
+            ' The symbol is the SymbolType whose enum value equals n.
+            Me.Zgc.GraphPane.AddCurve(temp, InternalSensors_SelList(temp), NumToColor(n), CType(n, SymbolType))
             ColorNum += 1
 
         Next
@@ -425,6 +427,11 @@ Partial Public Class MiveViaMain
         InternalSensors_SelectGraph()
         Me.Zgc.AxisChange()
         Me.Zgc.Refresh()
+    End Sub
+
+    Private Sub CheckedListBox_Sel_Graph_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles CheckedListBox_Sel_Graph.ItemCheck
+        ' CheckedItems is updated only after this event, so the rebuild is deferred.
+        Me.BeginInvoke(New MethodInvoker(Sub() CheckedListBox_Sel_Graph_SelectedValueChanged(sender, EventArgs.Empty)))
     End Sub
 
 #End Region
