@@ -267,9 +267,9 @@ Partial Public Class MiveViaMain
                     Case CardIo.TDomeState.DomeStop
                         PictureBox_DomeImage.Image = My.Resources.Resources.dome_Stop_shutter_Close
                     Case CardIo.TDomeState.DomeRotateCW
-                        PictureBox_DomeImage.Image = My.Resources.Resources.dome_CCW_shutter_Close
-                    Case CardIo.TDomeState.DomeRotateCCW
                         PictureBox_DomeImage.Image = My.Resources.Resources.dome_CW_shutter_Close
+                    Case CardIo.TDomeState.DomeRotateCCW
+                        PictureBox_DomeImage.Image = My.Resources.Resources.dome_CCW_shutter_Close
                 End Select
 
             Case CardIo.TShutterState.ShutterIsOpen
@@ -499,8 +499,8 @@ Partial Public Class MiveViaMain
         If CheckShutterMoveTime = True Then
             dt = Now.Subtract(timeCounterShutterMoveStart)
             ' Def_ShutterMaxOpeningTime is in seconds, and 0 turns this check off.
-            ' CheckShutterMoveTime is not cleared here, so the stop and error 102 repeat each
-            ' pass until the end-position test below clears the flag.
+            ' myDomeShutterStop_Top clears CheckShutterMoveTime, so the stop and error 102 are
+            ' issued once per move.
             If (dt.TotalSeconds > My.Settings.Def_ShutterMaxOpeningTime) AndAlso (My.Settings.Def_ShutterMaxOpeningTime > 0) Then
                 ' stop shutter..
                 If MiveViaUSB_cardExists_Top(myDome.card) Then
@@ -620,9 +620,8 @@ Partial Public Class MiveViaMain
 
         ' The call is ignored until the form handle exists.
         If Created = False Then Exit Sub
-        ' Conversion errors are skipped. If the text is neither "Home", "Park" nor a number,
-        ' AZcurrentPosition keeps 0 and that azimuth is sent. The implicit conversion uses the
-        ' current culture's decimal separator.
+        ' If the text is neither "Home", "Park" nor a number, no azimuth is sent. The
+        ' conversion uses the current culture's decimal separator.
         On Error Resume Next
 
         ' select Az choose by user
@@ -634,7 +633,7 @@ Partial Public Class MiveViaMain
             Case "Park"
                 AZcurrentPosition = My.Settings.Def_DomeParkPosition
             Case Else
-                AZcurrentPosition = CurrentDomeGoToPosition.Text
+                If Double.TryParse(CurrentDomeGoToPosition.Text, AZcurrentPosition) = False Then Exit Sub
         End Select
 
         ' Az Dome goto Position Ascom

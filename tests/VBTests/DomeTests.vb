@@ -110,6 +110,10 @@ Public Class DomeTests
                                    myDome.Pause(300)
                                    Assert.Equal(az, Dome.Azimuth)
 
+                                   ' A go-to position that is no number sends none.
+                                   m.CurrentDomeGoToPosition.Text = "1OO"
+                                   m.ButtonGoTo.PerformClick()
+                                   Assert.Equal(az, Dome.Azimuth)
                                    m.CurrentDomeGoToPosition.Text = "100"
                                    m.ButtonGoTo.PerformClick()
                                    Assert.InRange(Dome.Azimuth, 99.0, 101.0)
