@@ -231,9 +231,9 @@ Partial Public Class MiveViaMain
     End Sub
 
     Private Sub ButtonHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonHome.Click
-        ' The confirmation is asked only when the shutter is not cable powered. Cancel returns
+        ' The confirmation is asked only when the shutter is cable powered. Cancel returns
         ' before any state is changed.
-        If Not My.Settings.Def_Shutter_Powered_By_Cable Then
+        If My.Settings.Def_Shutter_Powered_By_Cable Then
             If MsgBox("This function can rotate dome out of the limits range" & vbCrLf & "It always work in CCW direction", MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then
                 Exit Sub
             End If
@@ -279,6 +279,7 @@ Partial Public Class MiveViaMain
         SaveDomeCounters() ' in case user change Azimuth half way.
 
         f.ShowDialog()      ' Show the new form modally
+        f.Dispose()
 
         ' The old counter is aligned with the current one so that old and current match after the
         ' dialog.
@@ -676,7 +677,9 @@ Partial Public Class MiveViaMain
         ' The 40 degree wedge starts 20 degrees before the dome azimuth, so it is centred on it.
         ' At azimuth 90 it spans -20 to 20, centred on the right edge under "E".
         e.Graphics.FillPie(tempBrushScopePie, tempDomeWidth, tempDomeHeigtht, DomeWidth, DomeHeight, -110 + tempDomeAz, 40)
-        e.Graphics.DrawEllipse(New Pen(Color.PaleGoldenrod, 1), tempDomeWidth + 4, tempDomeHeigtht + 4, DomeWidth - 8, DomeHeight - 8)
+        Using ellipsePen As New Pen(Color.PaleGoldenrod, 1)
+            e.Graphics.DrawEllipse(ellipsePen, tempDomeWidth + 4, tempDomeHeigtht + 4, DomeWidth - 8, DomeHeight - 8)
+        End Using
 
         'Draw wind sensor
         If My.Settings.Def_Weather_StationType <> "None" Then
@@ -685,7 +688,9 @@ Partial Public Class MiveViaMain
                 e.Graphics.FillPie(Brushes.DarkRed, tempDomeWidth, tempDomeHeigtht, DomeWidth, DomeHeight, myDome.m_Weather.WindDirection - 4 - 90, 8)
             End If
         End If
-        e.Graphics.DrawRectangle(New Pen(Color.LightGray, 1), 0, 0, DomeWidth - 1, DomeHeight - 1)
+        Using borderPen As New Pen(Color.LightGray, 1)
+            e.Graphics.DrawRectangle(borderPen, 0, 0, DomeWidth - 1, DomeHeight - 1)
+        End Using
 
         If Not myDome.m_scope Is Nothing Then
             If (myDome.m_scope.ScopeConnected) Then
@@ -702,13 +707,16 @@ Partial Public Class MiveViaMain
         End If
 
         ' The sweep value is drawn as a number near the top centre of the sketch.
-        e.Graphics.DrawString(shutterOpenArcTemp.ToString, New Font("Arial", 8, FontStyle.Bold), myRedBrush, DomeXLoc - 6, 12)
+        Using arcFont As New Font("Arial", 8, FontStyle.Bold)
+            e.Graphics.DrawString(shutterOpenArcTemp.ToString, arcFont, myRedBrush, DomeXLoc - 6, 12)
+        End Using
 
         e.Graphics.DrawString("W", drFont, myRedBrushPie, 1, DomeYLoc - 6)
         e.Graphics.DrawString("E", drFont, myRedBrushPie, DomeWidth - 10, DomeYLoc - 6)
         e.Graphics.DrawString("N", drFont, myRedBrushPie, DomeXLoc - 4, 0)
 
         e.Graphics.DrawString("Dome Radar", drFont, Brushes.Gray, 3, DomeHeight - 11)
+        drFont.Dispose()
         drFont = Nothing
     End Sub
 

@@ -95,7 +95,7 @@ Public Class DomeTests
 
     <Fact>
     Public Sub MainWindowDomeButtonsTurnGoHomeParkAndDerotate()
-        FromHome(NoSettings(), Sub()
+        FromHome(New Dictionary(Of String, Object) From {{"Def_Shutter_Powered_By_Cable", True}}, Sub()
                                    Dim m As MiveViaMain = myDome.MiveViaMainForm
                                    Mouse(m.ButtonCW, True)
                                    WaitFor(Function() Dome.Azimuth >= 20)
@@ -117,6 +117,12 @@ Public Class DomeTests
                                    m.CurrentDomeGoToPosition.Text = "100"
                                    m.ButtonGoTo.PerformClick()
                                    Assert.InRange(Dome.Azimuth, 99.0, 101.0)
+                                   ' With the shutter on a cable, Home asks first; the closed box cancels.
+                                   m.ButtonHome.PerformClick()
+                                   Assert.StartsWith("ASCOM.SolraVex: This function can rotate dome", Assert.Single(Messages))
+                                   Messages.Clear()
+                                   Assert.InRange(Dome.Azimuth, 99.0, 101.0)
+                                   Settings.Def_Shutter_Powered_By_Cable = False
                                    m.ButtonHome.PerformClick()
                                    Assert.True(Dome.AtHome)
                                    m.ButtonPark.PerformClick()
