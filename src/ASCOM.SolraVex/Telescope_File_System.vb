@@ -37,6 +37,7 @@ Public Class Telescope_File_System
             m_Ra = 0.0
             m_SideOfPier = PierSide.pierUnknown
             m_Slewing = False
+            m_AtPark = False
             m_ScopeIsConnected = False
         End Try
     End Sub
