@@ -72,7 +72,7 @@ Public Class VellmanK8055Card
     ''
     Private CardHandler = -1
     ''' <summary>
-    ''' -1 means not yet opened; CardOpen runs CardInit only while this is negative.
+    ''' -1 means not yet opened; CardOpen runs CardInit only while this is 0 or less.
     ''' </summary>
     Private CardCounts = - 1
     Private CardList = Nothing
@@ -454,10 +454,10 @@ Public Class VellmanK8055Card
         ''
         '' initialize USB card only if previous state open error
         ''
-        If CardCounts < 0 Then
-            ' Only the first call opens the card. CardCounts starts at -1, and CardInit leaves it
-            ' at OpenDevice + 1, which is 0 or more while OpenDevice returns -1 or more, so later
-            ' calls reuse the stored result.
+        If CardCounts <= 0 Then
+            ' The card is opened again until a call succeeds. CardCounts starts at -1, and CardInit
+            ' leaves it at OpenDevice + 1, which is 0 or more while OpenDevice returns -1 or more,
+            ' so later calls reuse a stored result above 0.
             CardHandler = CardInit ()
         End If
 
@@ -468,9 +468,9 @@ Public Class VellmanK8055Card
         ' These steps run on every call, whether or not the card opened.
         SetCounterDebounceTime (2, My.Settings.Def_CounterDebounceTime)
 
-        ' This drops all eight relays but leaves the Out flags as they were; CardClearAllDigital
-        ' does both. setStateOutDigitalChannel compares against those flags before writing.
-        ClearAllDigital ()
+        ' This drops all eight relays and clears the Out flags with them.
+        ' setStateOutDigitalChannel compares against those flags before writing.
+        CardClearAllDigital ()
         ResetCounter (1)
         ResetCounter (2)
 
@@ -478,10 +478,11 @@ Public Class VellmanK8055Card
     End Function
 
     Public Sub CardClose ()
-        ' CardHandler and CardCounts keep their values after closing, so CardStateTxt still
-        ' reports the last open result and a later CardOpen skips CardInit.
+        ' CardHandler keeps its value after closing, so CardStateTxt still reports the last open
+        ' result; CardCounts returns to -1 so a later CardOpen runs CardInit.
         If CardHandler > 0 Then
             CloseDevice ()
+            CardCounts = - 1
         End If
     End Sub
 
