@@ -227,11 +227,12 @@ RetrivedCardError:
     End Property
 
     ''' <summary>
-    ''' Unlike GetInput, the role is used directly here, not remapped through OutRole.
+    ''' Like GetInput, the role is read from the output that OutRole gives it, the one that
+    ''' CardSetDigitalChannel writes.
     ''' </summary>
     Private ReadOnly Property GetOutput(ByVal i As TOutRole) As CheckState
         Get
-            Select Case i
+            Select Case OutRole(i)
                 Case TOutRole.RotateCCW : Return Out1
                 Case TOutRole.RotateCW : Return Out2
                 Case TOutRole.Shutter_1_Open : Return Out3

@@ -225,12 +225,12 @@ End_Function:
     End Property
 
     ''' <summary>
-    ''' Unlike GetInput, this selects on the role directly. The OutRole remapping only applies when
-    ''' writing, through OutRoleToOutput.
+    ''' Like GetInput, this selects on the output that OutRole gives the role, the one that
+    ''' OutRoleToOutput writes.
     ''' </summary>
     Private ReadOnly Property GetOutput(ByVal i As CardIo.TOutRole) As CheckState
         Get
-            Select Case i
+            Select Case OutRole(i)
                 Case TOutRole.RotateCCW : GetOutput = Out1
                 Case TOutRole.RotateCW : GetOutput = Out2
                 Case TOutRole.Shutter_1_Open : GetOutput = Out3

@@ -212,12 +212,13 @@ l2:
     End Property
 
     ''' <summary>
-    ''' Unlike GetInput, no role mapping is applied on read. OutRole only changes which channel
-    ''' CardSetDigitalChannel and CardClearDigitalChannel write.
+    ''' Like GetInput, roles 1 to 14 are read from the output that OutRole gives them, the one
+    ''' CardSetDigitalChannel and CardClearDigitalChannel write. The four extra roles have the
+    ''' fixed channels 29 to 32, which Out15 to Out18 hold.
     ''' </summary>
     Private ReadOnly Property [GetOutput](ByVal i As CardIo.TOutRole) As CheckState
         Get
-            Select Case i
+            Select Case If(i > CardIo.TOutRole.Shutter_2_Close, i, OutRole(i))
                 Case CardIo.TOutRole.RotateCCW
                     Return Out1
                 Case CardIo.TOutRole.RotateCW
