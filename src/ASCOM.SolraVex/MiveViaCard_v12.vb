@@ -1527,8 +1527,8 @@ End_Function:
 
     End Sub
     ''' <summary>
-    ''' The getter returns no value of its own. It only turns on the settings whose bits are set in
-    ''' m_AutoClose_Events, and a clear bit leaves its setting unchanged.
+    ''' The getter returns m_AutoClose_Events. It also turns on the settings whose bits are set in
+    ''' it, and a clear bit leaves its setting unchanged.
     ''' </summary>
     Public Property Shutter_AutoClose_Events() As Integer
         Get
@@ -1540,7 +1540,7 @@ End_Function:
             If getBit(m_AutoClose_Events, 5) = CheckState.Checked Then My.Settings.Def_Use_Card_FreeInput_Sensor = True
             If getBit(m_AutoClose_Events, 6) = CheckState.Checked Then My.Settings.Def_Use_Low_Dome_Battery_Treshold = True
 
-
+            Return CInt(m_AutoClose_Events)
         End Get
         Set(ByVal value As Integer)
 
