@@ -1045,11 +1045,11 @@ L2:
         ' Different values can be obtains using this READ ONLY functions
         Get
             Shutter_2_State = TShutterState.ShutterUnknown
-            If Me.Shutter_2_Stop <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterStop
+            If Me.Shutter_2_Stop = CheckState.Checked Then Shutter_2_State = CardIo.TShutterState.ShutterStop
             If Me.Inp(CardIo.TInpRole.Shutter_2_Open) <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsOpen
             If Me.Inp(CardIo.TInpRole.Shutter_2_Close) <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsClose
-            If Me.Shutter_2_Close <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsClosing
-            If Me.Shutter_2_Open <> CheckState.Unchecked Then Shutter_2_State = CardIo.TShutterState.ShutterIsOpening
+            If Me.Shutter_2_Close = CheckState.Checked Then Shutter_2_State = CardIo.TShutterState.ShutterIsClosing
+            If Me.Shutter_2_Open = CheckState.Checked Then Shutter_2_State = CardIo.TShutterState.ShutterIsOpening
             If Me.Shutter_2_Open = CheckState.Checked Or Me.Shutter_2_Close = CheckState.Checked Then
 
                 m_Shutter_Move_Counter_2 = m_Shutter_Move_Counter_2 + 1

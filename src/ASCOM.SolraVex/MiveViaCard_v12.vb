@@ -1064,19 +1064,19 @@ End_Function:
     End Property
 
     ''' <summary>
-    ''' With the Shutter_2 getters returning -1, each "&lt;&gt; Unchecked" test passes, and the last
-    ''' one leaves ShutterIsOpening.
+    ''' The Shutter_2 getters return -1, which is not Checked, so only the limit inputs set the
+    ''' state.
     ''' </summary>
     Public ReadOnly Property Shutter_2_State() As CardIo.TShutterState
 
         Get
             Shutter_2_State = CardIo.TShutterState.ShutterUnknown
 
-            If Me.Shutter_2_Stop <> CheckState.Unchecked Then Shutter_2_State = TShutterState.ShutterStop
+            If Me.Shutter_2_Stop = CheckState.Checked Then Shutter_2_State = TShutterState.ShutterStop
             If Me.Inp(TInpRole.Shutter_2_Open) <> CheckState.Unchecked Then Shutter_2_State = TShutterState.ShutterIsOpen
             If Me.Inp(TInpRole.Shutter_2_Close) <> CheckState.Unchecked Then Shutter_2_State = TShutterState.ShutterIsClose
-            If Me.Shutter_2_Close <> CheckState.Unchecked Then Shutter_2_State = TShutterState.ShutterIsClosing
-            If Me.Shutter_2_Open <> CheckState.Unchecked Then Shutter_2_State = TShutterState.ShutterIsOpening
+            If Me.Shutter_2_Close = CheckState.Checked Then Shutter_2_State = TShutterState.ShutterIsClosing
+            If Me.Shutter_2_Open = CheckState.Checked Then Shutter_2_State = TShutterState.ShutterIsOpening
 
             ' While shutter 2 is driven, this counts reads and clears both limit inputs on each
             ' one. After more than 1000 reads it sets the matching limit input and stops the
