@@ -1877,8 +1877,8 @@ Public Class MiveViaCard_Simulator
                     m_Pover_Status_Counter = 0
 
                 End If
-            Else ' m_Pover_Status_Counter < m_Power_Status_Counter_Max
-
+            ElseIf m_Power_Status <> PowerStatus.PowerFail Then
+                m_Pover_Status_Counter = 0
             End If
 
             ' Change the Power From Go To Power Fail To Power Fail if the Counter Max Has been reached

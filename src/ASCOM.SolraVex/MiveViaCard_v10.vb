@@ -1688,6 +1688,8 @@ RetrivedCardError:
                 Else    'otherwise back to good status
                     m_Pover_Status_Counter = 0
                 End If
+            ElseIf m_Power_Status <> PowerStatus.PowerFail Then
+                m_Pover_Status_Counter = 0
             End If
 
             'put the flags

@@ -1743,6 +1743,8 @@ End_Function:
                     m_Pover_Status_Counter = 0
                 End If
 
+            ElseIf m_Power_Status <> CardIo.PowerStatus.PowerFail Then
+                m_Pover_Status_Counter = 0
             End If
 
             If m_Pover_Status_Counter >= m_Power_Status_Counter_Max And m_Power_Status = CardIo.PowerStatus.PowerFail Then

@@ -1659,15 +1659,16 @@ l2:
     ''' </summary>
     Public ReadOnly Property GetPowerStatus() As CardIo.PowerStatus
         Get
-            ' Counts consecutive PowerFail readings. Once the count reaches the maximum it is
-            ' no longer touched, so a later PowerOk does not reset it and the next failure is
-            ' reported as PowerFail at once.
+            ' Counts consecutive PowerFail readings up to the maximum. Any other reading resets
+            ' the count, so each new failure is counted again from the start.
             If m_Pover_Status_Counter < m_Power_Status_Counter_Max Then
                 If m_Power_Status = CardIo.PowerStatus.PowerFail Then
                     m_Pover_Status_Counter += 1
                 Else
                     m_Pover_Status_Counter = 0
                 End If
+            ElseIf m_Power_Status <> CardIo.PowerStatus.PowerFail Then
+                m_Pover_Status_Counter = 0
             End If
 
             If m_Pover_Status_Counter >= m_Power_Status_Counter_Max And m_Power_Status = CardIo.PowerStatus.PowerFail Then
