@@ -507,15 +507,15 @@ L2:
 #Region "Public Functions / PROPERTIES Only readable"
 
     ''' <summary>
-    ''' Built from the first eight character codes of the first device in the list; only the first
-    ''' card is named.
+    ''' Built from the first eight character codes of the listed device at Def_Card_USBdress, the one
+    ''' that CardOpen opens.
     ''' </summary>
     Public ReadOnly Property FTDIDeviceName() As String
         Get
             If CardCounts > 0 Then
                 Dim DevName As String = ""
                 For i As Integer = 0 To 7
-                    DevName = DevName & Chr(CardList(0)(i))
+                    DevName = DevName & Chr(CardList(My.Settings.Def_Card_USBdress)(i))
                 Next
                 Return DevName
             Else

@@ -444,8 +444,8 @@ End_Function:
     End Property
 
     ''' <summary>
-    ''' Built from the first 8 values of the first entry in CardList, each converted with Chr. That
-    ''' entry must hold at least 8 values.
+    ''' Built from the first 8 values of the CardList entry at Def_Card_USBdress, the one that
+    ''' CardOpen opens, each converted with Chr. That entry must hold at least 8 values.
     ''' </summary>
     Public ReadOnly Property FTDIDeviceName() As String
         Get
@@ -453,7 +453,7 @@ End_Function:
                 Dim DeviceName As String = ""
                 Dim i As Integer
                 For i = 0 To 7
-                    DeviceName = DeviceName & Chr(CardList(0)(i))
+                    DeviceName = DeviceName & Chr(CardList(My.Settings.Def_Card_USBdress)(i))
                 Next
                 Return DeviceName
             End If
