@@ -534,6 +534,7 @@ RetrivedCardError:
         If CardHandler > 0 Then
             Card.CloseDevice(CardHandler, MyError.ErrorNum)
         End If
+        CardHandler = 0
     End Sub
 
     Public ReadOnly Property CardStateTxt As String

@@ -594,7 +594,7 @@ End_Function:
         ' CardHandler is untyped, so this comparison is late-bound. A handle of 0 means nothing
         ' was opened.
         If CardHandler > 0 Then Card.CloseDevice(CardHandler, MyError.ErrorNum)
-
+        CardHandler = 0
 
     End Sub
 

@@ -601,6 +601,7 @@ l2:
         If CardHandler > 0 Then
             Card.CloseDevice(CardHandler, MyError.ErrorNum)
         End If
+        CardHandler = 0
     End Sub
 
     ''' <summary>
