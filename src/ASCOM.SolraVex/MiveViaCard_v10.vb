@@ -615,6 +615,9 @@ RetrivedCardError:
             If CardExists = True Then
 
                 CardState = Card.ReadAllDigital(CardHandler, MyError.ErrorNum)
+                ' A failed read is treated like no card: 0 is returned and the caches keep their
+                ' last values.
+                If MyError.ErrorNum <> 0 Then Return 0
                 If CardStateOld <> CardState Then
                     ' Only output roles 1 to 14 are refreshed from the card. Roles 15 to 18 keep
                     ' whatever was last written through Out.

@@ -727,6 +727,9 @@ L2:
             CardState = 0
             If CardExists Then
                 CardState = Card.ReadAllDigital(CardHandler, MyError.ErrorNum)   ' here most likely the changes of the status occoured 
+                ' A failed read is treated like no card: 0 is returned and the caches keep their
+                ' last values.
+                If MyError.ErrorNum <> 0 Then Return 0
                 If CardStateOld <> CardState Then
                     'PATCH for unstable relay card (not all relay can be fon on same time)
                     For i As Integer = 1 To 14

@@ -693,6 +693,9 @@ End_Function:
             CardState = 0
             If CardExists Then
                 CardState = Card.ReadAllDigital(CardHandler, MyError.ErrorNum)
+                ' A failed read is treated like no card: 0 is returned and the caches keep their
+                ' last values.
+                If MyError.ErrorNum <> 0 Then Return 0
                 If CardStateOld <> CardState Then
                     Dim i As Integer
                     ' Only outputs 1 to 14 are refreshed from the port. Entries 15 to 18 keep

@@ -691,6 +691,9 @@ l2:
             CardState = 0
             If CardExists Then
                 CardState = Card.ReadAllDigitalExt(CType(CardHandler, Integer), MyError.ErrorNum)
+                ' A failed read is treated like no card: 0 is returned and the caches keep their
+                ' last values.
+                If MyError.ErrorNum <> 0 Then Return 0
 
                 If CardStateOld <> CardState Then
                     Dim i As Integer
