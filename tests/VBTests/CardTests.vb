@@ -18,20 +18,26 @@ Public Class CardTests
 
     <Fact>
     Public Sub CardV20IsFoundAndSwitchesAndSlews()
-        WithCard("MiveViaUSB v2.0", "MiveViaUSB Card v2", 1,
-                 Sub()
-                     Assert.Equal(CardIo.TCardTypes.stMiveViaUSBCard_v20, myDome.card.CardType)
-                     SwitchAndSlew("Fan")
-                     ' The main window's CCW button, held, turns the dome; released, stops it.
-                     Dim Main As MiveViaMain = myDome.MiveViaMainForm, Az As Double = Dome.Azimuth
-                     Mouse(Main.ButtonCCW, True)
-                     WaitFor(Function() (Az - Dome.Azimuth + 360) Mod 360 >= 5, 10)
-                     Mouse(Main.ButtonCCW, False)
-                     Az = Dome.Azimuth
-                     myDome.Pause(1000)
-                     Assert.Equal(Az, Dome.Azimuth)
-                     Assert.Equal(0, myDome.errorNumber)
-                 End Sub)
+        ' The fan and light relays swapped between their outputs: each role reads back its own.
+        Dim Roles = Swap(New Dictionary(Of String, Object) From {{"Def_Relays_Role_Number_07_Light_On_Off", 8}, {"Def_Relays_Role_Number_08_Fan_On_Off", 7}})
+        Try
+            WithCard("MiveViaUSB v2.0", "MiveViaUSB Card v2", 1,
+                     Sub()
+                         Assert.Equal(CardIo.TCardTypes.stMiveViaUSBCard_v20, myDome.card.CardType)
+                         SwitchAndSlew("Fan")
+                         ' The main window's CCW button, held, turns the dome; released, stops it.
+                         Dim Main As MiveViaMain = myDome.MiveViaMainForm, Az As Double = Dome.Azimuth
+                         Mouse(Main.ButtonCCW, True)
+                         WaitFor(Function() (Az - Dome.Azimuth + 360) Mod 360 >= 5, 10)
+                         Mouse(Main.ButtonCCW, False)
+                         Az = Dome.Azimuth
+                         myDome.Pause(1000)
+                         Assert.Equal(Az, Dome.Azimuth)
+                         Assert.Equal(0, myDome.errorNumber)
+                     End Sub)
+        Finally
+            Swap(Roles)
+        End Try
         Assert.Empty(Messages)
     End Sub
 
