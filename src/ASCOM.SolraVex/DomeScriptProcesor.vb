@@ -76,7 +76,10 @@ Public Class DomeScriptProcesor
             ' error.
             Select Case sl.ScriptCommand.ToUpper
                 Case Is = "GOTO"
-                    Call MyDomeGoTo_Top(sl.CommandParam1)
+                    Dim GoToAz As Double
+                    If Double.TryParse(sl.CommandParam1, GoToAz) Then
+                        Call MyDomeGoTo_Top(GoToAz)
+                    End If
                 Case Is = "STOP"
                     Call MyDomeStop_Top()
                 Case Is = "FINDHOME"

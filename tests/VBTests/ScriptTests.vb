@@ -33,8 +33,8 @@ Public Class ScriptTests
 
     ''' <summary>
     ''' The line rules: a line of one word is a command alone, words are split at single spaces,
-    ''' commands and On/Off match in any case, and an unknown command or a Wait with no number is
-    ''' passed over.
+    ''' commands and On/Off match in any case, and an unknown command or a GoTo or Wait with no
+    ''' number is passed over.
     ''' </summary>
     <Fact>
     Public Sub ScriptLinesParseAndUnknownCommandsArePassedOver()
@@ -43,7 +43,7 @@ Public Class ScriptTests
                Directory.CreateDirectory(Settings.Def_Script_Directory)
                Try
                    File.WriteAllLines(Path.Combine(Settings.Def_Script_Directory, "My Script 2.txt"),
-                                      {"Jump 90", "goto 250", "Stop", "Wait", "relay Fan on", "Wait 1"})
+                                      {"Jump 90", "GoTo", "goto 250", "Stop", "Wait", "relay Fan on", "Wait 1"})
                    Dim t As Date = Now
                    Dome_TopLevel_Command.ExecuteScript("My Script 2")
                    Assert.True(Now.Subtract(t).TotalSeconds >= 1)
