@@ -178,39 +178,39 @@ Public Class Class_DomeMapPoints
 
         sr = My.Computer.FileSystem.OpenTextFileReader(MapPointsFileName)
         Try
-        Dim s As String, p As DomeMapPoint_Org.Point
-        While Not sr.EndOfStream
-            s = sr.ReadLine
+            Dim s As String, p As DomeMapPoint_Org.Point
+            While Not sr.EndOfStream
+                s = sr.ReadLine
 
-            point_index = ConvertNumber(ReadNextNumber(s))
-            T_az = ConvertNumber(ReadNextNumber(s))
-            T_alt = ConvertNumber(ReadNextNumber(s))
-            D_az = ConvertNumber(ReadNextNumber(s))
-            D_alt = ConvertNumber(ReadNextNumber(s))
-            point_status = ConvertNumber(ReadNextNumber(s))
-            PierFlip = ConvertNumber(ReadNextNumber(s))
-
-
-            p = New DomeMapPoint_Org.Point
+                point_index = ConvertNumber(ReadNextNumber(s))
+                T_az = ConvertNumber(ReadNextNumber(s))
+                T_alt = ConvertNumber(ReadNextNumber(s))
+                D_az = ConvertNumber(ReadNextNumber(s))
+                D_alt = ConvertNumber(ReadNextNumber(s))
+                point_status = ConvertNumber(ReadNextNumber(s))
+                PierFlip = ConvertNumber(ReadNextNumber(s))
 
 
-            p.T_az = T_az
-            p.T_alt = T_alt
-            ' A stored 0.0 means the normal side; any other value counts as pier flipped.
-            If PierFlip = 0.0 Then
-                p.PierFlip = False
-                m_NumberOfPoints_Normal += 1
-            Else
-                p.PierFlip = True
-                m_NumberOfPoints_Oposite += 1
-            End If
-            p.D_az = D_az
-            p.D_alt = D_alt
-            p.status = point_status
-            MapPoints.Add(p)
-            p = Nothing
+                p = New DomeMapPoint_Org.Point
 
-        End While
+
+                p.T_az = T_az
+                p.T_alt = T_alt
+                ' A stored 0.0 means the normal side; any other value counts as pier flipped.
+                If PierFlip = 0.0 Then
+                    p.PierFlip = False
+                    m_NumberOfPoints_Normal += 1
+                Else
+                    p.PierFlip = True
+                    m_NumberOfPoints_Oposite += 1
+                End If
+                p.D_az = D_az
+                p.D_alt = D_alt
+                p.status = point_status
+                MapPoints.Add(p)
+                p = Nothing
+
+            End While
         Finally
             sr.Dispose()
         End Try
