@@ -1869,7 +1869,7 @@ Public Class MiveViaCard_Simulator
             ' We get the power status detection from the detection reserved for the dome driver
 
             ' Increment Power Fail Counter, if required
-            If (m_Pover_Status_Counter < m_Power_Status_Counter_Max) Then
+            If (m_Pover_Status_Counter < m_Power_Status_Counter_Max) Or (m_Power_Status <> PowerStatus.PowerFail) Then
                 ' If the power status is fail then increate until the counter is reached. should means is stable
                 If m_Power_Status = PowerStatus.PowerFail Then
                     m_Pover_Status_Counter = m_Pover_Status_Counter + 1
@@ -1877,8 +1877,8 @@ Public Class MiveViaCard_Simulator
                     m_Pover_Status_Counter = 0
 
                 End If
-            ElseIf m_Power_Status <> PowerStatus.PowerFail Then
-                m_Pover_Status_Counter = 0
+            Else ' m_Pover_Status_Counter < m_Power_Status_Counter_Max
+
             End If
 
             ' Change the Power From Go To Power Fail To Power Fail if the Counter Max Has been reached

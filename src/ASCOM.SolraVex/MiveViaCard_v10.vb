@@ -1685,15 +1685,13 @@ RetrivedCardError:
     Public ReadOnly Property GetPowerStatus() As PowerStatus
         Get
             'normal safe condition
-            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Then
+            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Or m_Power_Status <> PowerStatus.PowerFail Then
                 'increment power failure counter
                 If m_Power_Status = PowerStatus.PowerFail Then
                     m_Pover_Status_Counter = m_Pover_Status_Counter + 1
                 Else    'otherwise back to good status
                     m_Pover_Status_Counter = 0
                 End If
-            ElseIf m_Power_Status <> PowerStatus.PowerFail Then
-                m_Pover_Status_Counter = 0
             End If
 
             'put the flags

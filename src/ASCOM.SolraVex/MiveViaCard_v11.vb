@@ -1608,14 +1608,12 @@ L2:
 
             '-------------------------------------------------------------------------------
             'under the settings..... there's a sensor on dome... this can generate an auto close
-            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Then
+            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Or m_Power_Status <> PowerStatus.PowerFail Then
                 If m_Power_Status = PowerStatus.PowerFail Then
                     m_Pover_Status_Counter = m_Pover_Status_Counter + 1
                 Else
                     m_Pover_Status_Counter = 0
                 End If
-            ElseIf m_Power_Status <> PowerStatus.PowerFail Then
-                m_Pover_Status_Counter = 0
             End If
             ' The count rises only while it is below the maximum and returns to 0 whenever power is
             ' not failing, so each new failure is counted again from the start.

@@ -1735,7 +1735,7 @@ End_Function:
             ' m_Power_Status is only refreshed by ReadPowerSoursceStatus, and this property may
             ' overwrite it with PowerGoToFail. Call ReadPowerSoursceStatus before each read here,
             ' or the next call sees PowerGoToFail, treats it as not failing and resets the count.
-            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Then
+            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Or m_Power_Status <> CardIo.PowerStatus.PowerFail Then
 
 
                 If m_Power_Status = CardIo.PowerStatus.PowerFail Then
@@ -1746,8 +1746,6 @@ End_Function:
                     m_Pover_Status_Counter = 0
                 End If
 
-            ElseIf m_Power_Status <> CardIo.PowerStatus.PowerFail Then
-                m_Pover_Status_Counter = 0
             End If
 
             If m_Pover_Status_Counter >= m_Power_Status_Counter_Max And m_Power_Status = CardIo.PowerStatus.PowerFail Then

@@ -1665,14 +1665,12 @@ l2:
         Get
             ' Counts consecutive PowerFail readings up to the maximum. Any other reading resets
             ' the count, so each new failure is counted again from the start.
-            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Then
+            If m_Pover_Status_Counter < m_Power_Status_Counter_Max Or m_Power_Status <> CardIo.PowerStatus.PowerFail Then
                 If m_Power_Status = CardIo.PowerStatus.PowerFail Then
                     m_Pover_Status_Counter += 1
                 Else
                     m_Pover_Status_Counter = 0
                 End If
-            ElseIf m_Power_Status <> CardIo.PowerStatus.PowerFail Then
-                m_Pover_Status_Counter = 0
             End If
 
             If m_Pover_Status_Counter >= m_Power_Status_Counter_Max And m_Power_Status = CardIo.PowerStatus.PowerFail Then
