@@ -797,9 +797,9 @@ RetrivedCardError:
             Case 0 To 25
                 DeltaAzCounter = DeltaAzCounter
             Case 26 To 65
-                DeltaAzCounter = DeltaAzCounter - Round(DomeInertia / 2)
+                DeltaAzCounter = Math.Max(1, DeltaAzCounter - Round(DomeInertia / 2))
             Case Else
-                DeltaAzCounter = DeltaAzCounter - DomeInertia
+                DeltaAzCounter = Math.Max(1, DeltaAzCounter - DomeInertia)
         End Select
 
         Select Case direction

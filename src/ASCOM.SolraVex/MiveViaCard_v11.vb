@@ -895,9 +895,9 @@ L2:
             Case 26 To 65
                 ' CLng rounds halves to even, so an inertia of 5 subtracts 2 and an inertia of 7
                 ' subtracts 4.
-                DeltaAzCounter = DeltaAzCounter - CLng(DomeInertia / 2)
+                DeltaAzCounter = Math.Max(1, DeltaAzCounter - CLng(DomeInertia / 2))
             Case Else
-                DeltaAzCounter = DeltaAzCounter - DomeInertia
+                DeltaAzCounter = Math.Max(1, DeltaAzCounter - DomeInertia)
         End Select
 
         Select Case direction

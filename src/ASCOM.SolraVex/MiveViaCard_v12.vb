@@ -879,14 +879,14 @@ End_Function:
             Case 0 To 25
                 DeltaAzCounter = DeltaAzCounter '
             Case 26 To 65
-                DeltaAzCounter = CLng(DeltaAzCounter - Math.Round(i / 2))
+                DeltaAzCounter = CLng(Math.Max(1, DeltaAzCounter - Math.Round(i / 2)))
 
             Case Else
-                DeltaAzCounter = DeltaAzCounter - i
+                DeltaAzCounter = Math.Max(1, DeltaAzCounter - i)
         End Select
 
-        ' A negative delta after the subtraction cannot be converted to UInt16 and throws
-        ' OverflowException. The inertia must therefore stay below the delta it is taken from.
+        ' An inertia as large as the move leaves one count, so the dome still starts and the
+        ' UInt16 conversion below never gets a negative delta.
         Select Case direction
             Case TDomeState.DomeRotateCW
                 Card.CWRotation(CardHandler, CType(DeltaAzCounter, UInt16), MyError.ErrorNum)

@@ -853,17 +853,17 @@ l2:
         DeltaAzCounter = Convert.ToUInt16(DeltaAzCounter)
         w = My.Settings.Def_DomeInertia
 
-        ' Def_DomeInertia must stay small enough to keep the result at or above 0, because the
-        ' UInt16 conversion below accepts only 0 to 65535.
+        ' An inertia as large as the move leaves one count, so the dome still starts and the
+        ' UInt16 conversion below never gets a negative delta.
         Select Case DeltaAzCounter
             Case 0 To 25
                 'Move on less even 25 СounterCounterDelta = 0
                 DeltaAzCounter = DeltaAzCounter
             Case 26 To 65
                 'Move on delta now decrease to half movement
-                DeltaAzCounter = CLng(DeltaAzCounter - Math.Round(w / 2))
+                DeltaAzCounter = CLng(Math.Max(1, DeltaAzCounter - Math.Round(w / 2)))
             Case Else
-                DeltaAzCounter = DeltaAzCounter - w
+                DeltaAzCounter = Math.Max(1, DeltaAzCounter - w)
         End Select
 
         ' Any direction other than CW or CCW sends no command.

@@ -7,12 +7,26 @@ Imports ASCOM.SolraVex
 Public Class CardTests
 
     <Fact>
-    Public Sub CardV11IsFoundAndSwitchesAndSlews()
+    Public Sub CardsV11AndV12AreFoundAndSwitchAndSlew()
         WithCard("MiveViaUSB v1.1", "MiveViaUSB Card", 1,
                  Sub()
                      Assert.Equal(CardIo.TCardTypes.stMiveViaUSBCard_v11, myDome.card.CardType)
                      SwitchAndSlew("Light")
                  End Sub)
+        ' v1.2, with a dome inertia above the move: the dome still turns, at least a count and at most
+        ' to the target, as the stand-in's dome does not coast.
+        Dim Inertia = Swap(New Dictionary(Of String, Object) From {{"Def_DomeInertia", 100}})
+        Try
+            WithCard("MiveViaUSB v1.2", "MiveViaUSB Card", 1,
+                     Sub()
+                         Assert.Equal(CardIo.TCardTypes.stMiveViaUSBCard_v12, myDome.card.CardType)
+                         Dim Az As Double = Dome.Azimuth
+                         Dome.SlewToAzimuth((Az + 30) Mod 360)
+                         Assert.InRange((Dome.Azimuth - Az + 360) Mod 360, 0.5, 31.0)
+                     End Sub)
+        Finally
+            Swap(Inertia)
+        End Try
         Assert.Empty(Messages)
     End Sub
 
