@@ -174,9 +174,9 @@ Partial Public Class Config
     End Sub
 
     Private Sub Def_DomeAzCounterFor360_TextChanged(sender As Object, e As EventArgs) Handles Def_DomeAzCounterFor360.TextChanged
-        ' This runs on every keystroke. A count of 0 gives an infinite scale, and empty or
-        ' non-numeric text makes CDbl throw while the user is still typing.
-        Def_CounterScale.Text = 360 / CDbl(Def_DomeAzCounterFor360.Text)
+        ' This runs on every keystroke. Val reads empty text as 0, so a box cleared while typing
+        ' shows an infinite scale, as a count of 0 does, until a number is typed.
+        Def_CounterScale.Text = 360 / Val(Def_DomeAzCounterFor360.Text)
     End Sub
 
     Private Sub ButtonSetParkPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetParkPosition.Click
@@ -381,6 +381,7 @@ Partial Public Class Config
 
     Private Sub Button_Def_Rotate_Range_From_Click(sender As Object, e As EventArgs) Handles Button_Def_Rotate_Range_From.Click
         Def_Rotate_Range_From.Text = myDome.setposition("Rotate From")
+        If myDome.card Is Nothing Then Exit Sub
         ' The card gets the value parsed back from the box, so the card and the displayed text
         ' always hold the same number.
         myDome.card.Rotate_Range_From = CDbl(Def_Rotate_Range_From.Text)
@@ -388,6 +389,7 @@ Partial Public Class Config
 
     Private Sub Button_Def_Rotate_Range_To_Click(sender As Object, e As EventArgs) Handles Button_Def_Rotate_Range_To.Click
         Def_Rotate_Range_To.Text = myDome.setposition("Rotate To")
+        If myDome.card Is Nothing Then Exit Sub
         myDome.card.Rotate_Range_To = CDbl(Def_Rotate_Range_To.Text)
     End Sub
 

@@ -91,6 +91,10 @@ Public Class ConfigTests
                    myDome.Config_Read_Write_to_Registry(myDome.TReadWriteSelector.selSave)
                    InConfig(Sub(f)
                                 Assert.Equal("77", f.Def_DomeParkPosition.Text)
+                                ' The counts per turn cleared and typed again give the scale.
+                                f.Def_DomeAzCounterFor360.Text = ""
+                                f.Def_DomeAzCounterFor360.Text = "1440"
+                                Assert.Equal(CStr(0.25), f.Def_CounterScale.Text)
                                 f.Button_RestoreDefault.PerformClick()
                                 Assert.Equal("0", f.Def_DomeParkPosition.Text)
                                 f.ButtonSaveSettings.PerformClick()
@@ -126,6 +130,14 @@ Public Class ConfigTests
                             Assert.Equal("77", f.Def_DomeParkPosition.Text)
                             Assert.True(f.Def_SideOfPier_From_Diagram.Checked)
                             Assert.Equal(ini, f.Def_Load_Save_Config_ToFile.Text)
+                            ' With no card, the rotate range buttons still take the dome's azimuth.
+                            f.TabControl1.SelectedTab = f.Dome
+                            Dim Range() As String = {f.Def_Rotate_Range_From.Text, f.Def_Rotate_Range_To.Text}
+                            f.Button_Def_Rotate_Range_From.PerformClick()
+                            f.Button_Def_Rotate_Range_To.PerformClick()
+                            Assert.Equal({myDome.setposition(""), myDome.setposition("")}, {f.Def_Rotate_Range_From.Text, f.Def_Rotate_Range_To.Text})
+                            f.Def_Rotate_Range_From.Text = Range(0)
+                            f.Def_Rotate_Range_To.Text = Range(1)
                             f.Button_Exit.PerformClick()
                         End Sub, AddressOf Dome.SetupDialog)
                ' Exit asks whether to save the changes; the test answers Cancel.
