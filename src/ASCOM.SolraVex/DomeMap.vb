@@ -20,10 +20,10 @@ Public Class DomeMap
         Dim sFilePath As String = My.Settings.Def_MapPoint_FileName
         myDome.Points.Save(sFilePath)
 
-        ' CDbl parses with the current culture, which matches the default "15,5". Text that is not
-        ' a number throws here.
-        My.Settings.Def_MapPoint_Accuracy = CDbl(Me.Acuracy.Text)
-        My.Settings.Def_MapPoint_Radius = CDbl(Me.Radius.Text)
+        ' CDbl parses with the current culture, which matches the default "15,5". A box that does
+        ' not hold a number leaves its setting as it was.
+        If IsNumeric(Me.Acuracy.Text) Then My.Settings.Def_MapPoint_Accuracy = CDbl(Me.Acuracy.Text)
+        If IsNumeric(Me.Radius.Text) Then My.Settings.Def_MapPoint_Radius = CDbl(Me.Radius.Text)
 
         ' This clears the dome's reference to this form.
         myDome.F_DomeMap = Nothing
@@ -288,14 +288,15 @@ Err_Handler:
 
     ''' <summary>
     ''' The index wraps in both directions and may rest at -1, meaning no point is selected. For
-    ''' example, with 5 points, 4 + 1 gives 0, 0 - 1 gives -1, and -1 - 1 gives 4.
+    ''' example, with 5 points, 4 + 1 gives 0, 0 - 1 gives -1, and -1 - 1 gives 4. With no points
+    ''' it stays at -1.
     ''' </summary>
     Private Sub MapPointIndex_Change(ByVal delta As Integer)
 
         myDome.Points.MapPointIndex += delta
 
         If myDome.Points.MapPointIndex > myDome.Points.NumberOfPoints - 1 Then
-            myDome.Points.MapPointIndex = 0
+            myDome.Points.MapPointIndex = Math.Min(0, myDome.Points.NumberOfPoints - 1)
         End If
 
         If myDome.Points.MapPointIndex < -1 Then
@@ -584,6 +585,9 @@ Err_Handler:
         myDome.Points.MapPoints.Clear()
         SelectedPointIndex = -1 'mark as not selected
         myDome.Points.MapPointsChanged = True
+        ' The mesh is emptied too, and the selection goes with the points.
+        myDome.Points.MapPointsRelaseMemory()
+        Call MapPointIndex_Change(0)
     End Sub
 
     Private Sub zgc_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zgc.MouseDoubleClick

@@ -52,7 +52,22 @@ Public Class DomeMapTests
                    Main.ButtonSyncScope.PerformClick()
                    WaitFor(Function() Not Dome.Slewing AndAlso Math.Abs(Dome.Azimuth - CDbl(Map.D_Az.Text)) <= 1)
                    Assert.Equal("Map", myDome.MapPointsIndicator)
+
+                   ' Cleared with a point selected: nothing is left to work out from, select, delete or slave to.
+                   Map.MapPointIndexNumber.Text = "1"
+                   Map.Button_Clear_Mesh.PerformClick()
+                   Map.Calculate.PerformClick()
+                   Assert.Equal(-1.0, CDbl(Map.D_Az.Text))
+                   Map.Button_Point_Delete.PerformClick()
+                   Map.Button_Point_Next.PerformClick()
+                   Map.Button_Sleve_Dome_To_Point.PerformClick()
+                   Assert.Equal(-1, myDome.Points.MapPointIndex)
+                   ' An empty box keeps its setting, and the editor still closes.
+                   Dim Accuracy As Double = Settings.Def_MapPoint_Accuracy
+                   Map.Acuracy.Text = ""
                    Map.Close()
+                   Assert.Null(myDome.F_DomeMap)
+                   Assert.Equal(Accuracy, Settings.Def_MapPoint_Accuracy)
                End Sub)
             ' Closing the editor offers to save the changed points.
             Assert.Equal(1, Messages.RemoveAll(Function(m) m.StartsWith("Save MapPoints")))
