@@ -316,9 +316,9 @@ Module Dome_TopLevel_Command
         myDome.DomeCommandProcesor()
         Dim EndTime, StartTime As Long
         StartTime = myDome.card.CardState_Current
-        ' Returns as soon as the card reports DomeRotateCW, not when calibration ends. There
-        ' is no pause between polls.
-        Do While (myDome.card.DomeState <> CardIo.TDomeState.DomeRotateCW)
+        ' Returns as soon as the card reports DomeRotateCW, not when calibration ends, or when
+        ' the card reports an error. There is no pause between polls.
+        Do While (myDome.card.DomeState <> CardIo.TDomeState.DomeRotateCW) And myDome.card.ErrorNumber = 0
             EndTime = myDome.card.CardState_Current
             myDome.MiveViaMainForm.DisplayDomeGlobalInfo()
             myDome.DomeCommandProcesor()
