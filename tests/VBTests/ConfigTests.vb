@@ -135,7 +135,8 @@ Public Class ConfigTests
                             Dim Range() As String = {f.Def_Rotate_Range_From.Text, f.Def_Rotate_Range_To.Text}
                             f.Button_Def_Rotate_Range_From.PerformClick()
                             f.Button_Def_Rotate_Range_To.PerformClick()
-                            Assert.Equal({myDome.setposition(""), myDome.setposition("")}, {f.Def_Rotate_Range_From.Text, f.Def_Rotate_Range_To.Text})
+                            Dim Here As String = myDome.setposition("")
+                            Assert.Equal({Here, Here}, {f.Def_Rotate_Range_From.Text, f.Def_Rotate_Range_To.Text})
                             f.Def_Rotate_Range_From.Text = Range(0)
                             f.Def_Rotate_Range_To.Text = Range(1)
                             f.Button_Exit.PerformClick()
